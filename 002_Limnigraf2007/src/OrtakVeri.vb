@@ -1,0 +1,3 @@
+Public Class OrtakVeri
+ 
+End Class
