@@ -24,7 +24,7 @@ Partial Public Class AnaSayfa1
         If e.KeyChar < "0" Or e.KeyChar > "9" Then
             If e.KeyChar <> ControlChars.Back Then
                 e.Handled = True
-                If e.KeyChar = ControlChars.Esc Then
+                If e.KeyChar = Chr(27) Then
                     Sifre.Focus()
                     Sifre.SelectAll()
                 End If

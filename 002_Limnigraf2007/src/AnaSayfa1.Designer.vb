@@ -2096,7 +2096,9 @@ Partial Class AnaSayfa1
         '
         'SerialPort
         '
-        Me.SerialPort.ParityReplace = CType(100, Byte)
+        ' Mono's SerialPort has no ParityReplace (it throws NotImplementedException); with Parity None it
+        ' never applies.
+        'Me.SerialPort.ParityReplace = CType(100, Byte)
         '
         'AnaSayfa1
         '
