@@ -182,532 +182,532 @@ Partial Public Class ADSLModem
     ' synchronous Invoke; the caller may read the control back on the next line.
 
     Private Sub AktarDurdurVisSet(ByVal [text] As String)
-        If Me.AktarDurdur.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AktarDurdurVisCallback(AddressOf AktarDurdurVisSet), New Object() {[text]})
         Else
             Me.AktarDurdur.Visible = CBool([text])
         End If
     End Sub
     Private Sub AlarmSet(ByVal [text] As String)
-        If Me.AlarmText.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AlarmTextCallback(AddressOf AlarmSet), New Object() {[text]})
         Else
             Me.AlarmText.Text = [text]
         End If
     End Sub
     Private Sub AlarmresSet(ByVal [text] As String)
-        If Me.AlarmReset1.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AlarmresEnabCallback(AddressOf AlarmresSet), New Object() {[text]})
         Else
             Me.AlarmReset1.Enabled = CBool([text])
         End If
     End Sub
     Private Sub AltAlarmReadSet(ByVal [text] As String)
-        If Me.AltAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AltAlarmReadCallback(AddressOf AltAlarmReadSet), New Object() {[text]})
         Else
             Me.AltAlarm.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub AltAlarmSet(ByVal [text] As String)
-        If Me.AltAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AltAlarmTextCallback(AddressOf AltAlarmSet), New Object() {[text]})
         Else
             Me.AltAlarm.Text = [text]
         End If
     End Sub
     Private Sub AltCheckSet(ByVal [text] As String)
-        If Me.AltAlarmCheck.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AltCheckTextCallback(AddressOf AltCheckSet), New Object() {[text]})
         Else
             Me.AltAlarmCheck.Checked = CBool([text])
         End If
     End Sub
     Private Sub AnlikSevSet(ByVal [text] As String)
-        If Me.AnlikSev.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AnlikSevTextCallback(AddressOf AnlikSevSet), New Object() {[text]})
         Else
             Me.AnlikSev.Text = [text]
         End If
     End Sub
     Private Sub AralikReadSet(ByVal [text] As String)
-        If Me.Aralik.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AralikReadCallback(AddressOf AralikReadSet), New Object() {[text]})
         Else
             Me.Aralik.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub AralikSet(ByVal [text] As String)
-        If Me.Aralik.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New AralikTextCallback(AddressOf AralikSet), New Object() {[text]})
         Else
             Me.Aralik.Text = [text]
         End If
     End Sub
     Private Sub BilgiOkuEnabSet(ByVal [text] As String)
-        If Me.BilgiOku.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BilgiOkuEnabCallback(AddressOf BilgiOkuEnabSet), New Object() {[text]})
         Else
             Me.BilgiOku.Enabled = CBool([text])
         End If
     End Sub
     Private Sub BirimEnabSet(ByVal [text] As String)
-        If Me.Birim.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BirimEnabCallback(AddressOf BirimEnabSet), New Object() {[text]})
         Else
             Me.Birim.Enabled = CBool([text])
         End If
     End Sub
     Private Sub BirimSet(ByVal [text] As String)
-        If Me.Birim.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BirimTextCallback(AddressOf BirimSet), New Object() {[text]})
         Else
             Me.Birim.Text = [text]
         End If
     End Sub
     Private Sub BlokSet(ByVal [text] As String)
-        If Me.Blok.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BlokTextCallback(AddressOf BlokSet), New Object() {[text]})
         Else
             Me.Blok.Text = [text]
         End If
     End Sub
     Private Sub BlokVisSet(ByVal [text] As String)
-        If Me.Blok.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BlokVisCallback(AddressOf BlokVisSet), New Object() {[text]})
         Else
             Me.Blok.Visible = CBool([text])
         End If
     End Sub
     Private Sub BolenReadSet(ByVal [text] As String)
-        If Me.Bolen.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BolenReadCallback(AddressOf BolenReadSet), New Object() {[text]})
         Else
             Me.Bolen.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub BolenSet(ByVal [text] As String)
-        If Me.Bolen.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BolenTextCallback(AddressOf BolenSet), New Object() {[text]})
         Else
             Me.Bolen.Text = [text]
         End If
     End Sub
     Private Sub BolgeReadSet(ByVal [text] As String)
-        If Me.Bolge.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BolgeReadCallback(AddressOf BolgeReadSet), New Object() {[text]})
         Else
             Me.Bolge.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub BolgeSet(ByVal [text] As String)
-        If Me.Bolge.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New BolgeTextCallback(AddressOf BolgeSet), New Object() {[text]})
         Else
             Me.Bolge.Text = [text]
         End If
     End Sub
     Private Sub EselReadSet(ByVal [text] As String)
-        If Me.Esel.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New EselReadCallback(AddressOf EselReadSet), New Object() {[text]})
         Else
             Me.Esel.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub EselSet(ByVal [text] As String)
-        If Me.Esel.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New EselTextCallback(AddressOf EselSet), New Object() {[text]})
         Else
             Me.Esel.Text = [text]
         End If
     End Sub
     Private Sub HafizaDSet(ByVal [text] As String)
-        If Me.HafizaD.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HafizaDTextCallback(AddressOf HafizaDSet), New Object() {[text]})
         Else
             Me.HafizaD.Text = [text]
         End If
     End Sub
     Private Sub HafizaDurumSet(ByVal [text] As String)
-        If Me.HafizaDurum.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HafizaDurumCallback(AddressOf HafizaDurumSet), New Object() {[text]})
         Else
             Me.HafizaDurum.Value = CInt([text])
         End If
     End Sub
     Private Sub HamDosyaAdi1Set(ByVal [text] As String)
-        If Me.HamDosyaAdi.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HamDosyaAdi1TextCallback(AddressOf HamDosyaAdi1Set), New Object() {[text]})
         Else
             Me.HamDosyaAdi.Visible = CBool([text])
         End If
     End Sub
     Private Sub HamDosyaAdiSet(ByVal [text] As String)
-        If Me.HamDosyaAdi.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HamDosyaAdiTextCallback(AddressOf HamDosyaAdiSet), New Object() {[text]})
         Else
             Me.HamDosyaAdi.Text = [text]
         End If
     End Sub
     Private Sub HavzaReadSet(ByVal [text] As String)
-        If Me.Havza.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HavzaReadCallback(AddressOf HavzaReadSet), New Object() {[text]})
         Else
             Me.Havza.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub HavzaSet(ByVal [text] As String)
-        If Me.Havza.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HavzaTextCallback(AddressOf HavzaSet), New Object() {[text]})
         Else
             Me.Havza.Text = [text]
         End If
     End Sub
     Private Sub HizliAlarmReadSet(ByVal [text] As String)
-        If Me.HizAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HizliAlarmReadCallback(AddressOf HizliAlarmReadSet), New Object() {[text]})
         Else
             Me.HizAlarm.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub HizAlarmSet(ByVal [text] As String)
-        If Me.HizAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HizliAlarmTextCallback(AddressOf HizAlarmSet), New Object() {[text]})
         Else
             Me.HizAlarm.Text = [text]
         End If
     End Sub
     Private Sub HizliCheckSet(ByVal [text] As String)
-        If Me.HizliAlarmCheck.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New HizliCheckTextCallback(AddressOf HizliCheckSet), New Object() {[text]})
         Else
             Me.HizliAlarmCheck.Checked = CBool([text])
         End If
     End Sub
     Private Sub IstasyomReadSet(ByVal [text] As String)
-        If Me.Istasyom.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New IstasyomReadCallback(AddressOf IstasyomReadSet), New Object() {[text]})
         Else
             Me.Istasyom.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub IstasyonSet(ByVal [text] As String)
-        If Me.Istasyom.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New IstasyonTextCallback(AddressOf IstasyonSet), New Object() {[text]})
         Else
             Me.Istasyom.Text = [text]
         End If
     End Sub
     Private Sub KurTarSet(ByVal [text] As String)
-        If Me.KurTar.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New KurTarTextCallback(AddressOf KurTarSet), New Object() {[text]})
         Else
             Me.KurTar.Text = [text]
         End If
     End Sub
     Private Sub LimTarSet(ByVal [text] As String)
-        If Me.LimTar.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New LimTarTextCallback(AddressOf LimTarSet), New Object() {[text]})
         Else
             Me.LimTar.Text = [text]
         End If
     End Sub
     Private Sub MaksimumSet(ByVal [text] As String)
-        If Me.Maksimum.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New MaksimumTextCallback(AddressOf MaksimumSet), New Object() {[text]})
         Else
             Me.Maksimum.Text = [text]
         End If
     End Sub
     Private Sub MesajSet(ByVal [text] As String)
-        If Me.Mesaj.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New MesajTextCallback(AddressOf MesajSet), New Object() {[text]})
         Else
             Me.Mesaj.Visible = CBool([text])
         End If
     End Sub
     Private Sub MinumumSet(ByVal [text] As String)
-        If Me.Minumum.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New MinumumTextCallback(AddressOf MinumumSet), New Object() {[text]})
         Else
             Me.Minumum.Text = [text]
         End If
     End Sub
     Private Sub OrtUrtReadSet(ByVal [text] As String)
-        If Me.OrtUrt.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New OrtUrtReadCallback(AddressOf OrtUrtReadSet), New Object() {[text]})
         Else
             Me.OrtUrt.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub OrtUrtSet(ByVal [text] As String)
-        If Me.OrtUrt.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New OrtUrtTextCallback(AddressOf OrtUrtSet), New Object() {[text]})
         Else
             Me.OrtUrt.Text = [text]
         End If
     End Sub
     Private Sub PilDurumSet(ByVal [text] As String)
-        If Me.PilDurum.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New PilDurumTextCallback(AddressOf PilDurumSet), New Object() {[text]})
         Else
             Me.PilDurum.Text = [text]
         End If
     End Sub
     Private Sub PilDurumuSet(ByVal [text] As String)
-        If Me.PilDurumu.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New PilDurumuTextCallback(AddressOf PilDurumuSet), New Object() {[text]})
         Else
             Me.PilDurumu.Value = CInt([text])
         End If
     End Sub
     Private Sub PilVoltSet(ByVal [text] As String)
-        If Me.Pilvolt.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New PilVoltTextCallback(AddressOf PilVoltSet), New Object() {[text]})
         Else
             Me.Pilvolt.Text = [text]
         End If
     End Sub
     Private Sub RS485Set(ByVal [text] As String)
-        If Me.RS485.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New RS484TextCallback(AddressOf RS485Set), New Object() {[text]})
         Else
             Me.RS485.Text = [text]
         End If
     End Sub
     Private Sub RS485EnabSet(ByVal [text] As String)
-        If Me.RS485.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New RS485EnabCallback(AddressOf RS485EnabSet), New Object() {[text]})
         Else
             Me.RS485.Enabled = CBool([text])
         End If
     End Sub
     Private Sub ResButon1Set(ByVal [text] As String)
-        If Me.ResButon.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New ResButon1Callback(AddressOf ResButon1Set), New Object() {[text]})
         Else
             Me.ResButon.Enabled = CBool([text])
         End If
     End Sub
     Private Sub ResButonSet(ByVal [text] As String)
-        If Me.ResButon.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New ResButonTextCallback(AddressOf ResButonSet), New Object() {[text]})
         Else
             Me.ResButon.Text = [text]
         End If
     End Sub
     Private Sub ResLabelVisSet(ByVal [text] As String)
-        If Me.ResLabel.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New ResLabelVisCallback(AddressOf ResLabelVisSet), New Object() {[text]})
         Else
             Me.ResLabel.Visible = CBool([text])
         End If
     End Sub
     Private Sub ResSifreSet(ByVal [text] As String)
-        If Me.ResSifre.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New ResSifreTextCallback(AddressOf ResSifreSet), New Object() {[text]})
         Else
             Me.ResSifre.Text = [text]
         End If
     End Sub
     Private Sub ResSifreVisSet(ByVal [text] As String)
-        If Me.ResSifre.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New ResSifreVisCallback(AddressOf ResSifreVisSet), New Object() {[text]})
         Else
             Me.ResSifre.Visible = CBool([text])
         End If
     End Sub
     Private Sub Ring1Set(ByVal [text] As String)
-        If Me.Ring1.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New Ring1TextCallback(AddressOf Ring1Set), New Object() {[text]})
         Else
             Me.Ring1.Text = [text]
         End If
     End Sub
     Private Sub Ring2Set(ByVal [text] As String)
-        If Me.Ring2.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New Ring2TextCallback(AddressOf Ring2Set), New Object() {[text]})
         Else
             Me.Ring2.Text = [text]
         End If
     End Sub
     Private Sub Ring3Set(ByVal [text] As String)
-        If Me.Ring3.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New Ring3TextCallback(AddressOf Ring3Set), New Object() {[text]})
         Else
             Me.Ring3.Text = [text]
         End If
     End Sub
     Private Sub Ring4Set(ByVal [text] As String)
-        If Me.Ring4.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New Ring4TextCallback(AddressOf Ring4Set), New Object() {[text]})
         Else
             Me.Ring4.Text = [text]
         End If
     End Sub
     Private Sub Ring5Set(ByVal [text] As String)
-        If Me.Ring5.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New Ring5TextCallback(AddressOf Ring5Set), New Object() {[text]})
         Else
             Me.Ring5.Text = [text]
         End If
     End Sub
     Private Sub SeriNoSet(ByVal [text] As String)
-        If Me.SeriNoTipi.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New SeriNoTextCallback(AddressOf SeriNoSet), New Object() {[text]})
         Else
             Me.SeriNoTipi.Text = [text]
         End If
     End Sub
     Private Sub SifreSet(ByVal [text] As String)
-        If Me.Sifre.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New SifreTextCallback(AddressOf SifreSet), New Object() {[text]})
         Else
             Me.Sifre.Text = [text]
         End If
     End Sub
     Private Sub SifreVisSet(ByVal [text] As String)
-        If Me.Sifre.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New SifreVisCallback(AddressOf SifreVisSet), New Object() {[text]})
         Else
             Me.Sifre.Visible = CBool([text])
         End If
     End Sub
     Private Sub SifreLblVisSet(ByVal [text] As String)
-        If Me.Sifrelbl.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New SifrelblVisCallback(AddressOf SifreLblVisSet), New Object() {[text]})
         Else
             Me.Sifrelbl.Visible = CBool([text])
         End If
     End Sub
     Private Sub SonTarihSet(ByVal [text] As String)
-        If Me.SonTarih.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New SonTarTextCallback(AddressOf SonTarihSet), New Object() {[text]})
         Else
             Me.SonTarih.Text = [text]
         End If
     End Sub
     Private Sub TxtDosyaAdi1Set(ByVal [text] As String)
-        If Me.TxtDosyaAdi.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New TxtDosyaAdi1TextCallback(AddressOf TxtDosyaAdi1Set), New Object() {[text]})
         Else
             Me.TxtDosyaAdi.Visible = CBool([text])
         End If
     End Sub
     Private Sub TxtDosyaAdiSet(ByVal [text] As String)
-        If Me.TxtDosyaAdi.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New TxtDosyaAdiTextCallback(AddressOf TxtDosyaAdiSet), New Object() {[text]})
         Else
             Me.TxtDosyaAdi.Text = [text]
         End If
     End Sub
     Private Sub UstAlarmReadSet(ByVal [text] As String)
-        If Me.UstAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New UstAlarmReadCallback(AddressOf UstAlarmReadSet), New Object() {[text]})
         Else
             Me.UstAlarm.ReadOnly = CBool([text])
         End If
     End Sub
     Private Sub UstAlarmSet(ByVal [text] As String)
-        If Me.UstAlarm.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New UstAlarmTextCallback(AddressOf UstAlarmSet), New Object() {[text]})
         Else
             Me.UstAlarm.Text = [text]
         End If
     End Sub
     Private Sub UstCheckSet(ByVal [text] As String)
-        If Me.UstAlarmcheck.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New UstCheckTextCallback(AddressOf UstCheckSet), New Object() {[text]})
         Else
             Me.UstAlarmcheck.Checked = CBool([text])
         End If
     End Sub
     Private Sub VerTar1Set(ByVal [text] As String)
-        If Me.VerTar1.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VerTar1TextCallback(AddressOf VerTar1Set), New Object() {[text]})
         Else
             Me.VerTar1.Text = [text]
         End If
     End Sub
     Private Sub VerTar2Set(ByVal [text] As String)
-        If Me.VerTar2.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VerTar2TextCallback(AddressOf VerTar2Set), New Object() {[text]})
         Else
             Me.VerTar2.Text = [text]
         End If
     End Sub
     Private Sub VerTar3Set(ByVal [text] As String)
-        If Me.VerTar3.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VerTar3TextCallback(AddressOf VerTar3Set), New Object() {[text]})
         Else
             Me.VerTar3.Text = [text]
         End If
     End Sub
     Private Sub VerTar4Set(ByVal [text] As String)
-        If Me.VerTar4.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VerTar4TextCallback(AddressOf VerTar4Set), New Object() {[text]})
         Else
             Me.VerTar4.Text = [text]
         End If
     End Sub
     Private Sub VerTar5Set(ByVal [text] As String)
-        If Me.VerTar5.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VerTar5TextCallback(AddressOf VerTar5Set), New Object() {[text]})
         Else
             Me.VerTar5.Text = [text]
         End If
     End Sub
     Private Sub VeriOkuEnabSet(ByVal [text] As String)
-        If Me.VeriOku.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New VeriOkuEnabCallback(AddressOf VeriOkuEnabSet), New Object() {[text]})
         Else
             Me.VeriOku.Enabled = CBool([text])
         End If
     End Sub
     Private Sub YeniSifLblVisSet(ByVal [text] As String)
-        If Me.YenisifLbl.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New YeniSifLblVisCallback(AddressOf YeniSifLblVisSet), New Object() {[text]})
         Else
             Me.YenisifLbl.Visible = CBool([text])
         End If
     End Sub
     Private Sub YeniSifSet(ByVal [text] As String)
-        If Me.YeniSif.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New YeniSifTextCallback(AddressOf YeniSifSet), New Object() {[text]})
         Else
             Me.YeniSif.Text = [text]
         End If
     End Sub
     Private Sub YeniSifVisSet(ByVal [text] As String)
-        If Me.YeniSif.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New YeniSifVisCallback(AddressOf YeniSifVisSet), New Object() {[text]})
         Else
             Me.YeniSif.Visible = CBool([text])
         End If
     End Sub
     Private Sub YukleEnabSet(ByVal [text] As String)
-        If Me.Yukle.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New YukleEnabCallback(AddressOf YukleEnabSet), New Object() {[text]})
         Else
             Me.Yukle.Enabled = CBool([text])
         End If
     End Sub
     Private Sub YukleVisSet(ByVal [text] As String)
-        If Me.Yukle.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New YukleVisCallback(AddressOf YukleVisSet), New Object() {[text]})
         Else
             Me.Yukle.Visible = CBool([text])
         End If
     End Sub
     Private Sub VeriBarSet(ByVal [text] As String)
-        If Me.Veribar.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New veriDurumCallback(AddressOf VeriBarSet), New Object() {[text]})
         Else
             Me.Veribar.Value = CInt([text])
         End If
     End Sub
     Private Sub VerimaxSet(ByVal [text] As String)
-        If Me.Veribar.InvokeRequired Then
+        If Me.InvokeRequired Then
             Me.Invoke(New veriMaxCallback(AddressOf VerimaxSet), New Object() {[text]})
         Else
             Me.Veribar.Maximum = CInt([text])

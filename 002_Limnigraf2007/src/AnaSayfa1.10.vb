@@ -112,7 +112,7 @@ Partial Public Class AnaSayfa1
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = False Then dilim = "54"
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = False Then dilim = "D4"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = False Then dilim = "94"
-        If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then dilim = "C4"
+        If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then dilim = "B4"
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = True Then dilim = "74"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = True Then dilim = "34"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = False Then dilim = "14"

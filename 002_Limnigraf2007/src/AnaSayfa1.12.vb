@@ -220,12 +220,12 @@ Partial Public Class AnaSayfa1
             Dim sg8 As String = HexVeri(52) + "/" + HexVeri(51) + "/" + HexVeri(50) + "  " + HexVeri(54) + ":" + HexVeri(55)
             If Mid(sg8, 1, 2) = "FF" Then Ring4.Text = "" Else Ring4.Text = sg8
 
-            If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
+            If Len(HexVeri(58)) = 1 Then HexVeri(58) = "0" & HexVeri(58)
             If Len(HexVeri(57)) = 1 Then HexVeri(57) = "0" & HexVeri(57)
             If Len(HexVeri(56)) = 1 Then HexVeri(56) = "0" & HexVeri(56)
             If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
-            Dim sg9 As String = HexVeri(59) + "/" + HexVeri(57) + "/" + HexVeri(56) + "  " + HexVeri(60) + ":" + HexVeri(61)
+            Dim sg9 As String = HexVeri(58) + "/" + HexVeri(57) + "/" + HexVeri(56) + "  " + HexVeri(60) + ":" + HexVeri(61)
             If Mid(sg9, 1, 2) = "FF" Then Ring5.Text = "" Else Ring5.Text = sg9
             '-----------------------------------
             If Len(HexVeri(163)) = 1 Then HexVeri(163) = "0" & HexVeri(163)

@@ -339,13 +339,13 @@ Partial Public Class AnaSayfa1
                 Ring4.Text = hexzaman
             End If
 
-            If Len(HexVeri(62)) = 1 Then HexVeri(62) = "0" & HexVeri(62)
+            If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
             If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
             If Len(HexVeri(63)) = 1 Then HexVeri(63) = "0" & HexVeri(63)
             If Len(HexVeri(64)) = 1 Then HexVeri(64) = "0" & HexVeri(64)
 
-            hexzaman = HexVeri(62) & "/" & HexVeri(60) & "/" & HexVeri(59) & "  " & HexVeri(63) & ":" & HexVeri(64)
+            hexzaman = HexVeri(61) & "/" & HexVeri(60) & "/" & HexVeri(59) & "  " & HexVeri(63) & ":" & HexVeri(64)
             If Mid(hexzaman, 1, 2) = "FF" Then
                 Ring5.Text = ""
             Else

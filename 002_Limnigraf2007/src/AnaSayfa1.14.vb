@@ -250,7 +250,7 @@ Partial Public Class AnaSayfa1
             'RING 1 İPTAL
 
             If Len(HexVeri(36)) = 1 Then HexVeri(36) = "0" & HexVeri(36)
-            ' Ring1 to Ring4 use the same six-byte layout, starting at 34, 40, 46 and 52.
+            ' Ring1 to Ring5 use the same six-byte layout, starting at 34, 40, 46, 52 and 58.
             If Len(HexVeri(34)) = 1 Then HexVeri(34) = "0" & HexVeri(34)
             If Len(HexVeri(35)) = 1 Then HexVeri(35) = "0" & HexVeri(35)
             If Len(HexVeri(38)) = 1 Then HexVeri(38) = "0" & HexVeri(38)
@@ -294,12 +294,12 @@ Partial Public Class AnaSayfa1
 
             'RING 5 İPTAL
 
-            If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
+            If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
             If Len(HexVeri(58)) = 1 Then HexVeri(58) = "0" & HexVeri(58)
             If Len(HexVeri(62)) = 1 Then HexVeri(62) = "0" & HexVeri(62)
             If Len(HexVeri(63)) = 1 Then HexVeri(63) = "0" & HexVeri(63)
-            yyy = (HexVeri(61) & "/" & HexVeri(59) & "/" & HexVeri(58) & "  " & HexVeri(62) & ":" & HexVeri(63))
+            yyy = (HexVeri(60) & "/" & HexVeri(59) & "/" & HexVeri(58) & "  " & HexVeri(62) & ":" & HexVeri(63))
 
             If Mid(yyy, 1, 2) = "FF" Then Ring5.Text = "" Else Ring5.Text = yyy
 

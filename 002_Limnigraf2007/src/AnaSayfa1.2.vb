@@ -4,6 +4,7 @@ Partial Public Class AnaSayfa1
     Private WithEvents MyPrintDocument As System.Drawing.Printing.PrintDocument
     Public WithEvents DataTime As System.Windows.Forms.Timer
     Private WithEvents SerialPort As System.IO.Ports.SerialPort   'datageldiginde bu event tetkileniyor
+    Public th As System.Threading.Thread
 
     Private Sub AnaSayfa_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim I As Integer
@@ -298,6 +299,12 @@ Partial Public Class AnaSayfa1
             End If
 
             Devam = True
+            ' Mono never raises DataReceived, so the line is listened to on a thread, as ADSLModem does.
+            If th Is Nothing OrElse Not th.IsAlive Then
+                th = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf Receive))
+                th.IsBackground = True
+                th.Start()
+            End If
 
             SerialPort.DtrEnable = True
 
@@ -328,6 +335,26 @@ Partial Public Class AnaSayfa1
             MsgBox("#HATA01#  Port numarının doğru secildiğnden emin olunuz", MsgBoxStyle.Exclamation)
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Puts the port's incoming bytes into GelenByteVeri (I counts them) while the port is open.
+    ''' SeriTimesay counts the quiet polls after them, so ReadTime and DataTime take a reply only
+    ''' once it has come whole.
+    ''' </summary>
+    Public Sub Receive()
+        Do While SerialPort.IsOpen
+            Try
+                If SerialPort.BytesToRead > 0 Then
+                    I = I + SerialPort.Read(GelenByteVeri, I, Math.Min(SerialPort.BytesToRead, GelenByteVeri.Length - I))
+                    SeriTimesay = 0
+                ElseIf I > 0 Then
+                    SeriTimesay = SeriTimesay + 1
+                End If
+            Catch ex As Exception
+            End Try
+            System.Threading.Thread.Sleep(50)
+        Loop
     End Sub
 
 End Class

@@ -221,6 +221,32 @@ Partial Public Class AnaSayfa1
         ' including keys the filter rejects.
         SifreButon.Enabled = True
     End Sub
+    Private Sub YeniSif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles YeniSif.KeyPress
+        If (e.KeyChar < "0" Or e.KeyChar > "9") Then
+            If e.KeyChar <> Chr(8) Then
+                e.Handled = True
+                If e.KeyChar = Chr(27) Then
+                    YeniSif.Focus() : YeniSif.SelectAll()
+                End If
+                Exit Sub
+            End If
+        Else
+
+        End If
+    End Sub
+    Private Sub Bolen_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Bolen.KeyPress
+        If (e.KeyChar < "0" Or e.KeyChar > "9") Then
+            If e.KeyChar <> Chr(8) Then
+                e.Handled = True
+                If e.KeyChar = Chr(27) Then
+                    Bolen.Focus() : Bolen.SelectAll()
+                End If
+                Exit Sub
+            End If
+        Else
+
+        End If
+    End Sub
     ''' <summary>
     ''' Starts a stored-data transfer from block 1, counting progress from 0.
     ''' </summary>

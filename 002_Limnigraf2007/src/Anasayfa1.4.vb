@@ -306,7 +306,7 @@ Partial Public Class AnaSayfa1
                     ilk2say1 = Convert.ToInt32(ilk2say, 16)
                     negatif = ""
 
-                    If eksicek = False Then
+                    If eksicek = True Then
                         If Len(ilk2say1) = 5 Then
                             If Mid(ilk2say1, 1, 2) = 65 Then
                                 ilk2say1 = Val(65536) - Val(ilk2say1)
