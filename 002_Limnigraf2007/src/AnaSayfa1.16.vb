@@ -13,15 +13,8 @@ Partial Public Class AnaSayfa1
             SifreButon.Enabled = False : SifYeni1 = True
             Exit Sub
         End If
-        StVeri = Nothing : I = 0 : SeriTimesay = 0 : Degistir = False
-        If SerialPort.IsOpen = True Then
-        Else
-            portkur()
-            Exit Sub
-        End If
-        SerialPort.Write("A")
-        Timeout.Enabled = True
-        ReadTime.Enabled = True
+        Degistir = False
+        UyanmaGonder()
     End Sub
     ''' <summary>
     ''' The first click reads the settings ("T4" with ResetButon), and the "IS" reply shows the
@@ -43,15 +36,7 @@ Partial Public Class AnaSayfa1
             CihazResetle = False
             ResButon.Text = "Reset" : ResLabel.Visible = False : ResSifre.Visible = False
         End If
-        StVeri = Nothing : I = 0 : SeriTimesay = 0
-        If SerialPort.IsOpen = True Then
-        Else
-            portkur()
-            Exit Sub
-        End If
-        SerialPort.Write("A")
-        Timeout.Enabled = True
-        ReadTime.Enabled = True
+        UyanmaGonder()
     End Sub
     ''' <summary>
     ''' Sends "A"; on "IA" ReadTime_Tick sends RH, RL or RR by AlarmTipi, and its "CA" clears the
@@ -59,6 +44,10 @@ Partial Public Class AnaSayfa1
     ''' </summary>
     Private Sub AlarmReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlarmReset.Click
         SifYeni1 = False : ResBasla = False : CihazResetle = False : SetupKuruldu = False : AlarmResetle = True
+        UyanmaGonder()
+    End Sub
+    ' Sends the wake byte "A" as VeriOku_Click does, opening the port first when it is closed.
+    Private Sub UyanmaGonder()
         StVeri = Nothing : I = 0 : SeriTimesay = 0
         If SerialPort.IsOpen = True Then
         Else

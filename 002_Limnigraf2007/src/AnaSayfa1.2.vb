@@ -276,7 +276,7 @@ Partial Public Class AnaSayfa1
             If ButonSecim = "Modem" Then
 
                 ' Modem mode also opens the port named in PortNo, not ModemPort. The two agree
-                ' only because the load copies the same saved value into both.
+                ' because the load and ModemBag_Click copy the same port into both.
                 SerialPort.PortName = PortNo.Text
                 ' The modem line runs at 9600 baud with default buffers. The direct link below
                 ' uses 19200 baud, a 1030-byte read buffer and a 1500 ms read timeout.
