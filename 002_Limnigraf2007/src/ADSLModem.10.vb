@@ -159,7 +159,7 @@ Partial Public Class ADSLModem
                 HizliCheckSet(True)
             End If
             If HexVeri(27) = "F4" Then
-                UstCheckSet(False)
+                UstCheckSet(True)
                 AltCheckSet(True)
                 HizliCheckSet(True)
             End If
@@ -270,12 +270,12 @@ Partial Public Class ADSLModem
             Dim Tarih9 As String = HexVeri(54) & "/" & HexVeri(53) & "/" & HexVeri(52) & "  " & HexVeri(56) & ":" & HexVeri(57)
             If Mid(Tarih9, 1, 2) = "FF" Then Ring4Set("") Else Ring4Set(Tarih9)
 
-            If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
+            If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
             If Len(HexVeri(58)) = 1 Then HexVeri(58) = "0" & HexVeri(58)
             If Len(HexVeri(62)) = 1 Then HexVeri(62) = "0" & HexVeri(62)
             If Len(HexVeri(63)) = 1 Then HexVeri(63) = "0" & HexVeri(63)
-            Dim Tarih10 As String = HexVeri(61) & "/" & HexVeri(59) & "/" & HexVeri(58) & "  " & HexVeri(62) & ":" & HexVeri(63)
+            Dim Tarih10 As String = HexVeri(60) & "/" & HexVeri(59) & "/" & HexVeri(58) & "  " & HexVeri(62) & ":" & HexVeri(63)
             If Mid(Tarih10, 1, 2) = "FF" Then Ring5Set("") Else Ring5Set(Tarih10)
 
 

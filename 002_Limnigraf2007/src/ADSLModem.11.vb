@@ -121,7 +121,7 @@ Partial Public Class ADSLModem
                 Call RS485Set("Açık")
             Else : Call RS485Set("Kapalı")
             End If
-            Dim Bekleme As String = HexVeri(10) + HexVeri(9)
+            Dim Bekleme As String = HexVeri(13) + HexVeri(12)
             BeklemeSuresi = Convert.ToInt32(Bekleme, 16)
             If Len(HexVeri(16)) = 1 Then
                 HexVeri(16) = "0" + HexVeri(16)
@@ -196,7 +196,7 @@ Partial Public Class ADSLModem
                     Call HizliCheckSet(True)
                 End If
                 If HexVeri(30) = "F4" Then
-                    Call UstCheckSet(False)
+                    Call UstCheckSet(True)
                     Call AltCheckSet(True)
                     Call HizliCheckSet(True)
                 End If
@@ -332,12 +332,12 @@ Partial Public Class ADSLModem
                 Else
                     Call Ring4Set(ring4)
                 End If
-                If Len(HexVeri(64)) = 1 Then HexVeri(64) = "0" + HexVeri(64)
+                If Len(HexVeri(63)) = 1 Then HexVeri(63) = "0" + HexVeri(63)
                 If Len(HexVeri(62)) = 1 Then HexVeri(62) = "0" + HexVeri(62)
                 If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" + HexVeri(61)
                 If Len(HexVeri(65)) = 1 Then HexVeri(65) = "0" + HexVeri(65)
                 If Len(HexVeri(66)) = 1 Then HexVeri(66) = "0" + HexVeri(66)
-                Dim ring5 As String = HexVeri(64) + "/" + HexVeri(62) + "/" + HexVeri(61) + "  " + HexVeri(65) + ":" + HexVeri(66)
+                Dim ring5 As String = HexVeri(63) + "/" + HexVeri(62) + "/" + HexVeri(61) + "  " + HexVeri(65) + ":" + HexVeri(66)
                 If Mid(ring5, 1, 2) = "FF" Then
                     Call Ring5Set("")
                 Else

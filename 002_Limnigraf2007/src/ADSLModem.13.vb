@@ -51,7 +51,7 @@ Partial Public Class ADSLModem
     ''' Resets all mode flags before an info read. The read buttons are enabled only if Connect does
     ''' not throw.
     ''' </summary>
-    Private Sub VeriKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub VeriKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VeriKaydet.Click
 
 
         AlarmRes = False
@@ -88,7 +88,7 @@ Partial Public Class ADSLModem
             ModemKapat()
         End Try
     End Sub
-    Private Sub Zaman_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Zaman_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zaman.Tick
         If ZamanAsimis = True Then
             ZamanDeger = ZamanDeger + 1
             ' Gives up after 25 ticks of ZamanAsimis. The status strings compared below must match

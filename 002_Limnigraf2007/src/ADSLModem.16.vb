@@ -143,7 +143,7 @@ Partial Public Class ADSLModem
 
     End Sub
 
-    Private Sub AlarmReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AlarmReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlarmReset.Click
 
         Bag = False
 

@@ -801,7 +801,7 @@ uc:
 
                         Isaret = ""
 
-                        If eksicek = False Then
+                        If eksicek = True Then
                             If Len(SaatGun) = 5 Then
                                 If Mid(SaatGun, 1, 2) = 65 Then
                                     SaatGun = Val(65536) - Val(SaatGun)

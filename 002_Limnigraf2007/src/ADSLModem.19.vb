@@ -59,7 +59,7 @@ Partial Public Class ADSLModem
     ''' including the header row's index of -1. That one fails on the first read, so the fields keep
     ''' their old values.
     ''' </summary>
-    Private Sub Liste_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub Liste_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Liste.CellContentClick
         Try
             IpNo.Text = TryCast(Liste.Rows(e.RowIndex).Cells("C10").Value, String)
             IstAdi.Text = TryCast(Liste.Rows(e.RowIndex).Cells("C2").Value, String)

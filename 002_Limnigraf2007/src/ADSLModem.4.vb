@@ -205,7 +205,7 @@ Partial Public Class ADSLModem
         ' Closing this form ends the whole application.
         Application.Exit()
     End Sub
-    Private Sub IstasyonEkle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IstasyonEkle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IstasyonEkle.Click
 
         TaramaZamani(RowSayi) = Liste.Rows(RowSayi).Cells(15).Value
 

@@ -173,8 +173,8 @@ Partial Public Class ADSLModem
                 End If
             End If
 
-            ' Byte 25 holds the upper, lower and fast-change alarm flags. F4 and 74 set the same
-            ' checks. A value not listed here leaves all three checks as they were.
+            ' Byte 25 holds the upper, lower and fast-change alarm flags. A value not listed here
+            ' leaves all three checks as they were.
             If HexVeri(25) = "D4" Then
                 UstCheckSet(True) : AltCheckSet(True) : HizliCheckSet(False)
             End If
@@ -188,7 +188,7 @@ Partial Public Class ADSLModem
                 UstCheckSet(False) : AltCheckSet(False) : HizliCheckSet(True)
             End If
             If HexVeri(25) = "F4" Then
-                UstCheckSet(False) : AltCheckSet(True) : HizliCheckSet(True)
+                UstCheckSet(True) : AltCheckSet(True) : HizliCheckSet(True)
             End If
             If HexVeri(25) = "74" Then
                 UstCheckSet(False) : AltCheckSet(True) : HizliCheckSet(True)

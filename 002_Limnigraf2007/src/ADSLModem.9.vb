@@ -130,7 +130,7 @@ Partial Class ADSLModem
                 HizliCheckSet(True)
             End If
             If HexVeri(28) = "F4" Then
-                UstCheckSet(False)
+                UstCheckSet(True)
                 AltCheckSet(True)
                 HizliCheckSet(True)
             End If
@@ -273,13 +273,12 @@ Partial Class ADSLModem
                 Ring4Set(tarih)
             End If
 
-            If Len(HexVeri(62)) = 1 Then HexVeri(62) = "0" & HexVeri(62)
+            If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
             If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
             If Len(HexVeri(63)) = 1 Then HexVeri(63) = "0" & HexVeri(63)
             If Len(HexVeri(64)) = 1 Then HexVeri(64) = "0" & HexVeri(64)
-            ' This slot skips byte 61 and takes the date from 62/60/59.
-            tarih = HexVeri(62) & "/" & HexVeri(60) & "/" & HexVeri(59) & "  " & HexVeri(63) & ":" & HexVeri(64)
+            tarih = HexVeri(61) & "/" & HexVeri(60) & "/" & HexVeri(59) & "  " & HexVeri(63) & ":" & HexVeri(64)
             If Mid(tarih, 1, 2) = "FF" Then
                 Ring5Set("")
             Else

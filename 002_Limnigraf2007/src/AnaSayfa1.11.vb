@@ -58,7 +58,7 @@ Partial Public Class AnaSayfa1
 
     Private Sub Cikis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cikis.Click
         BaglanKopar = 0
-        Application.Exit()
+        Close()
     End Sub
     Private Sub EksiSeviye_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EksiSeviye.Click
         ' The check state is toggled by the eksicek flag rather than by the control, and

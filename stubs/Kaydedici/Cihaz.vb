@@ -58,11 +58,14 @@ Public Class Cihaz
 
     ' ---- the memory of level readings ----
 
-    ' A plain, deterministic level curve in cm: a daily wave and a slower one.
+    Public Shared Fark As Integer = 0        ' --fark: cm added to every reading
+
+    ' A plain, deterministic level curve in cm: a daily wave and a slower one, moved by Fark. A
+    ' reading below the gauge zero goes as 16 bits, 65536 + v.
     Public Shared Function Seviye(t As DateTime) As Integer
         Dim dk = (t - New DateTime(2000, 1, 1)).TotalMinutes
         Dim v = 150 + 40 * Math.Sin(2 * Math.PI * dk / 1440) + 12 * Math.Sin(2 * Math.PI * dk / (1440 * 5.3))
-        Return Math.Max(0, Math.Min(65535, CInt(Math.Round(v))))
+        Return (CInt(Math.Round(v)) + Fark) And &HFFFF
     End Function
 
     ' The first record is one period after the slot that follows the install time.

@@ -19,6 +19,7 @@
 '                      in modem mode, the modem rings the PC; F is then removed
 '   --yeni             a new device: the settings read is answered with "IND" until set up
 '   --blok N           data block size in bytes (default 128, at most 1024)
+'   --fark N           cm added to every reading (-300: all below the gauge zero, sent as 65536 + v)
 '   --sessiz           no log on standard error
 Imports System.Collections.Generic
 Imports System.Globalization
@@ -70,6 +71,7 @@ Module Program
                 Case "--yeni" : yeni = True
                 Case "--blok" : blok = Math.Max(1, Math.Min(1024, CInt(deger())))
                 Case "--sessiz" : sessiz = True
+                Case "--fark" : Cihaz.Fark = CInt(deger())
                 Case Else
                     Console.Error.WriteLine("unknown option: " & a)
                     Return Kullanim()
@@ -155,7 +157,7 @@ Module Program
         Console.Error.WriteLine("usage: mono Kaydedici.exe seri|modem <device path> [options]" & vbLf &
                                 "       mono Kaydedici.exe tcp [--adres 127.0.0.1] [--port 80] [options]" & vbLf &
                                 "options: --durum FILE --sifirla --pin P --pin-yok --kurulum ""yyyy-MM-dd HH:mm""" & vbLf &
-                                "         --saat ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE --yeni --blok N --sessiz")
+                                "         --saat ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE --yeni --blok N --fark N --sessiz")
         Return 2
     End Function
 End Module

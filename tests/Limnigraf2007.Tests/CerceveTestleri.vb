@@ -28,7 +28,7 @@ Public Class CerceveTestleri
 
     ' Fills DecVeri/HexVeri from the received bytes as ReadTime_Tick (and ADSLModem.Receive) do,
     ' runs the parser and checks it showed no error box.
-    Private Shared Sub Coz(ByVal form As Object, ByVal cerceve As Byte(), ByVal ayristir As Action)
+    Friend Shared Sub Coz(ByVal form As Object, ByVal cerceve As Byte(), ByVal ayristir As Action)
         Dim dec As String() = CType(form.GetType().GetField("DecVeri", Her).GetValue(form), String())
         Dim hex As String() = CType(form.GetType().GetField("HexVeri", Her).GetValue(form), String())
         For k As Integer = 0 To cerceve.Length - 1

@@ -27,10 +27,12 @@ Friend Class Kaydedici
         Gunluk = ad & ".log"
         Dim exe As String = IO.Path.Combine(Kok(), "stubs/Kaydedici/bin/Release/net48/Kaydedici.exe")
         If kip = "tcp" Then
+            ' A port given as "--port N" (ADSLModem always connects to 80), else a free one.
             Dim dinleyici As New TcpListener(IPAddress.Loopback, 0)
             dinleyici.Start()
             TcpPort = CType(dinleyici.LocalEndpoint, IPEndPoint).Port
             dinleyici.Stop()
+            If Array.IndexOf(secenek, "--port") >= 0 Then TcpPort = CInt(secenek(Array.IndexOf(secenek, "--port") + 1))
             Baslat("mono '" & exe & "' tcp --port " & TcpPort & " " & String.Join(" ", secenek) & " 2>" & Gunluk)
         Else
             ' The program's end under a name Mono lists as a serial port: the port boxes are lists.
@@ -73,5 +75,7 @@ Friend Class Kaydedici
             Catch ex As Exception
             End Try
         Next
+        ' A killed socat leaves its link behind, and Mono would list it as a port.
+        If Port IsNot Nothing Then IO.File.Delete(Port)
     End Sub
 End Class
