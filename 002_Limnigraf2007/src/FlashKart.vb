@@ -58,7 +58,7 @@ Public Class FlashKart
         IO.Directory.CreateDirectory(HedefKlasor)
         For Each dosya As String In dosyalar
             Dim ad As String = IO.Path.GetFileName(dosya)
-            IO.File.Copy(dosya, IO.Path.Combine(HedefKlasor, ad), True)
+            IO.File.Copy(dosya, HedefKlasor & "\" & ad, True)
             aktarilan.Add(ad)
         Next
         LblDurum.Text = aktarilan.Count & " dosya " & HedefKlasor & " klasörüne aktarıldı."

@@ -16,8 +16,8 @@ Public Class FlashKartTestleri
             form.Show()
             form.TxtKlasor.Text = kart
             form.Aktar.PerformClick()
-            Assert.True(IO.File.Exists(IO.Path.Combine("C:\Limdat", "00100015123.26M")))
-            Assert.False(IO.File.Exists(IO.Path.Combine("C:\Limdat", "notlar.txt")))
+            Assert.True(IO.File.Exists("C:\Limdat\00100015123.26M"))
+            Assert.False(IO.File.Exists("C:\Limdat\notlar.txt"))
             Assert.Contains("00100015123.26M", mesaj.Metinler.Single())
 
             ' An empty folder gets a message and copies nothing.
