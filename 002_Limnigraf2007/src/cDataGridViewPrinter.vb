@@ -31,7 +31,11 @@ Public Class cDataGridViewPrinter
         SayfaNoVar = withPaging
         SiradakiSatir = 0
         SayfaNo = 0
-        If Belge IsNot Nothing Then AddHandler Belge.BeginPrint, AddressOf Belge_BeginPrint
+        If Belge IsNot Nothing Then
+            AddHandler Belge.BeginPrint, AddressOf Belge_BeginPrint
+            ' Mono leaves a shown preview's controller on the document: the next Print() would go there.
+            Belge.PrintController = New StandardPrintController()
+        End If
     End Sub
 
     Private Sub Belge_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs)
@@ -42,7 +46,14 @@ Public Class cDataGridViewPrinter
     ''' <summary>Draws one page; returns True while rows remain for another page.</summary>
     Public Function DrawDataGridView(ByVal e As PrintPageEventArgs) As Boolean
         Dim g As Graphics = e.Graphics
-        Dim alan As Rectangle = e.MarginBounds
+        ' Mono's printing places text in the printer's points, lines in the page unit (its preview
+        ' draws both alike), so a print is drawn in points: 0.72 of the hundredths of an inch.
+        Dim k As Single = 1
+        If Not Belge.PrintController.IsPreview Then
+            g.PageUnit = GraphicsUnit.Point
+            k = 0.72F
+        End If
+        Dim alan As New RectangleF(e.MarginBounds.X * k, e.MarginBounds.Y * k, e.MarginBounds.Width * k, e.MarginBounds.Height * k)
         SayfaNo += 1
 
         ' Visible columns in display order, scaled to the page width when wider.
@@ -55,16 +66,10 @@ Public Class cDataGridViewPrinter
         For Each col As DataGridViewColumn In sutunlar
             toplam += col.Width
         Next
-        Dim oran As Single = 1
-        If toplam > alan.Width Then oran = alan.Width / toplam
+        Dim oran As Single = k
+        If toplam * oran > alan.Width Then oran = alan.Width / toplam
         Dim solX As Single = alan.Left
         If Ortala Then solX = alan.Left + (alan.Width - toplam * oran) / 2
-
-        Dim hucreFmt As New StringFormat(StringFormatFlags.NoWrap)
-        hucreFmt.LineAlignment = StringAlignment.Center
-        hucreFmt.Trimming = StringTrimming.EllipsisCharacter
-        Dim ortaFmt As New StringFormat
-        ortaFmt.Alignment = StringAlignment.Center
 
         Dim y As Single = alan.Top
         Dim altSinir As Single = alan.Bottom
@@ -73,9 +78,10 @@ Public Class cDataGridViewPrinter
         ' Title
         If BaslikVar AndAlso BaslikYazi <> "" Then
             Dim bFont As Font = IIf(BaslikFont Is Nothing, yaziFont, BaslikFont)
-            Dim h As Single = g.MeasureString(BaslikYazi, bFont, alan.Width, ortaFmt).Height
+            Dim olcu As SizeF = g.MeasureString(BaslikYazi, bFont)
+            Dim h As Single = olcu.Height
             Using firca As New SolidBrush(BaslikRenk)
-                g.DrawString(BaslikYazi, bFont, firca, New RectangleF(alan.Left, y, alan.Width, h), ortaFmt)
+                g.DrawString(BaslikYazi, bFont, firca, alan.Left + (alan.Width - olcu.Width) / 2, y)
             End Using
             y += h + 5
         End If
@@ -83,7 +89,8 @@ Public Class cDataGridViewPrinter
         ' Page number at the bottom
         If SayfaNoVar Then
             Dim h As Single = yaziFont.GetHeight(g)
-            g.DrawString("Sayfa " & SayfaNo, yaziFont, Brushes.Black, New RectangleF(alan.Left, alan.Bottom - h, alan.Width, h), ortaFmt)
+            Dim sayfaYazi As String = "Sayfa " & SayfaNo
+            g.DrawString(sayfaYazi, yaziFont, Brushes.Black, alan.Left + (alan.Width - g.MeasureString(sayfaYazi, yaziFont).Width) / 2, alan.Bottom - h)
             altSinir -= h + 5
         End If
 
@@ -96,7 +103,7 @@ Public Class cDataGridViewPrinter
             Dim w As Single = col.Width * oran
             g.FillRectangle(Brushes.LightGray, x, y, w, basYuk)
             g.DrawRectangle(Pens.Black, x, y, w, basYuk)
-            g.DrawString(col.HeaderText, basFont, Brushes.Black, New RectangleF(x + 2, y, w - 4, basYuk), hucreFmt)
+            HucreYaz(g, col.HeaderText, basFont, x, y, w, basYuk)
             x += w
         Next
         y += basYuk
@@ -113,7 +120,7 @@ Public Class cDataGridViewPrinter
                     Dim w As Single = col.Width * oran
                     Dim yazi As String = Convert.ToString(satir.Cells(col.Index).FormattedValue)
                     g.DrawRectangle(Pens.Black, x, y, w, satirYuk)
-                    g.DrawString(yazi, yaziFont, Brushes.Black, New RectangleF(x + 2, y, w - 4, satirYuk), hucreFmt)
+                    HucreYaz(g, yazi, yaziFont, x, y, w, satirYuk)
                     x += w
                 Next
                 y += satirYuk
@@ -128,5 +135,18 @@ Public Class cDataGridViewPrinter
         Next
         Return False
     End Function
+
+    ' Cell text at a point (Mono's PostScript printing drops text drawn into a rectangle): 2 points
+    ' inside the cell, centred in its height, shortened with "..." when wider than the cell.
+    Private Sub HucreYaz(ByVal g As Graphics, ByVal yazi As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
+        If yazi Is Nothing Then yazi = ""
+        If g.MeasureString(yazi, f).Width > w - 4 Then
+            Do While yazi <> "" AndAlso g.MeasureString(yazi & "...", f).Width > w - 4
+                yazi = yazi.Substring(0, yazi.Length - 1)
+            Loop
+            yazi &= "..."
+        End If
+        g.DrawString(yazi, f, Brushes.Black, x + 2, y + (h - f.GetHeight(g)) / 2)
+    End Sub
 
 End Class
