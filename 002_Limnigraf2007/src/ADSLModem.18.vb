@@ -206,7 +206,7 @@ Partial Public Class ADSLModem
                 SonSaat = Mid(SonTarih.Text, 11, 2)
                 SonDakika = Mid(SonTarih.Text, 14, 2)
 
-                YBitisN = Mid(SonTarih.Text, 1, 2) & "." & Mid(SonTarih.Text, 4, 2) & "." & Mid(SonTarih.Text, 7, 2) & "  " & Mid(SonTarih.Text, 11, 5)
+                YBitisN = Mid(SonTarih.Text, 1, 2) & "." & Mid(SonTarih.Text, 4, 2) & ".20" & Mid(SonTarih.Text, 7, 2) & "  " & Mid(SonTarih.Text, 11, 5)
                 SignedN = Mid(SonTarih.Text, 1, 2) & "." & Mid(SonTarih.Text, 4, 2) & ".20" & Mid(SonTarih.Text, 7, 2) & "  " & Mid(SonTarih.Text, 11, 5)
 
                 ' In the last-record header line the date starts at column 27, after the

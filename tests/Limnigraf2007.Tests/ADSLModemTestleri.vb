@@ -15,8 +15,8 @@ Public Class ADSLModemTestleri
     Private Shared ReadOnly Kurulum As Date = Today.AddDays(-2).AddHours(6)
 
     ' The stand-in as a station on ADSLModem's port, with its flood alarm up.
-    Private Shared Function Istasyon() As Kaydedici
-        Return New Kaydedici("tcp", "--port", "80", "--alarm", "H", "--kurulum", Kurulum.ToString("yyyy-MM-ddTHH:mm"))
+    Private Shared Function Istasyon(ParamArray secenek() As String) As Kaydedici
+        Return New Kaydedici("tcp", {"--port", "80", "--alarm", "H", "--kurulum", Kurulum.ToString("yyyy-MM-ddTHH:mm")}.Concat(secenek).ToArray())
     End Function
 
     Private Shared Function Liste(ByVal f As ADSLModem) As DataGridView
@@ -77,8 +77,12 @@ Public Class ADSLModemTestleri
         Const Klasor As String = "C:\GPRS Online"
         Dim dosya As String = Klasor & "\012-02301-" & Kurulum.ToString("yyMMdd") & ".txt"
         IO.File.Delete(dosya)
-        Using hat As Kaydedici = Istasyon(), mesaj As New Mesajlar()
+        ' The station's clock an hour behind: its last reading is an hour old.
+        Using hat As Kaydedici = Istasyon("--saat", Now.AddHours(-1).ToString("yyyy-MM-ddTHH:mm")), mesaj As New Mesajlar()
             Dim f As ADSLModem = ModemAc("Deneme")
+            ' "Zaman Kaydet" keeps the row's minute for the later polls.
+            Sec(f, 0)
+            f.IstasyonEkle.PerformClick()
             f.KlasorAdi.Text = Klasor
             f.DataCheck.Checked = True
             f.Online.PerformClick()
@@ -89,6 +93,18 @@ Public Class ADSLModemTestleri
             Assert.Matches("^\d\d/\d\d \(\d\d:\d\d\)$", CStr(r.Cells("C14").Value))
             Assert.Contains(Kurulum.ToString("dd.MM.yyyy") & "  07:00     ", IO.File.ReadAllText(dosya))
             Assert.Empty(mesaj.Metinler)
+            ' The station's clock right: the next poll adds the newer reading to the file, and the
+            ' one after, with nothing newer, leaves it as it is.
+            Dim yeni As String = Now.ToString("dd.MM.yyyy  HH:00     ")
+            Assert.DoesNotContain(yeni, IO.File.ReadAllText(dosya))
+            hat.Dispose()
+            Using hat2 As Kaydedici = Istasyon()
+                Assert.True(Kaydedici.Beklet(Function() hat2.Kayit().Contains("connection closed"), 90), hat2.Kayit())
+                Dim metin As String = IO.File.ReadAllText(dosya)
+                Assert.Contains(yeni, metin)
+                Assert.True(Kaydedici.Beklet(Function() Split(hat2.Kayit(), "connection closed").Length = 3, 90), hat2.Kayit())
+                Assert.Equal({"Veri Aktarildi", metin}, {r.Cells("C16").Value, IO.File.ReadAllText(dosya)})
+            End Using
             f.OnlineIptal.PerformClick()
             Kapat(f)
         End Using
