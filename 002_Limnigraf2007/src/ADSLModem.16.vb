@@ -495,6 +495,7 @@ Partial Public Class ADSLModem
         ZamanAsimi.Enabled = False
 
         veriokut = False
+        VeriAktaracak = False
         setupokut = True
         Mesaj.Visible = False
         VeriBarSet(0)

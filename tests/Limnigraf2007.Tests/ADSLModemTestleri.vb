@@ -136,6 +136,29 @@ Public Class ADSLModemTestleri
     End Sub
 
     <Fact>
+    Public Sub AktarDurdur_IndirmeyiKeser()
+        Using hat As Kaydedici = Istasyon("--blok", "1"), mesaj As New Mesajlar()
+            Dim f As ADSLModem = ModemAc("Deneme")
+            f.VeriKaydet.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
+            f.İstasyonList.SelectedTab = f.TabPage3
+            f.VeriOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() f.Blok.Text = "3. Blok"), hat.Kayit())
+            f.AktarDurdur.PerformClick()
+            ' No more blocks are taken and nothing is written; the next read is answered.
+            Kaydedici.Beklet(Function() False, 1)
+            Dim blok As String = f.Blok.Text
+            Kaydedici.Beklet(Function() False, 3)
+            Assert.Equal(blok, f.Blok.Text)
+            Assert.False(f.TxtDosyaAdi.Visible)
+            f.LimnigrafOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Skip(1).Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
+            f.BaglantiSon.PerformClick()
+            Kapat(f)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub IstasyonListesi_OnizlemeIkiSayfa()
         Dim f As ADSLModem = ModemAc(Enumerable.Range(1, 40).Select(Function(k) "Istasyon " & k).ToArray())
         ' The print dialog is answered OK, the preview closed once it shows.
