@@ -298,11 +298,6 @@ Partial Public Class ADSLModem
 
         Deger = False
         AktarDurdurVisSet("False")
-        UstCheckSet("False")
-
-        AltCheckSet("False")
-
-        HizliCheckSet("False")
 
 
         BirimEnabSet("False")

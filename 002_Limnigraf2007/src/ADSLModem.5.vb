@@ -484,9 +484,6 @@ Partial Public Class ADSLModem
                                 End If
 
                                 If SetupKuruldu = True Then
-                                    UstCheckSet(False)
-                                    AltCheckSet(False)
-                                    HizliCheckSet(False)
                                     HizliAlarmReadSet(True)
                                     AltAlarmReadSet(True)
                                     UstAlarmReadSet(True)
@@ -520,9 +517,6 @@ Partial Public Class ADSLModem
                                             Exit Do
                                         End If
                                     ElseIf StVeri = "IS" Then
-                                        UstCheckSet(False)
-                                        AltCheckSet(False)
-                                        HizliCheckSet(False)
                                         HizliAlarmReadSet(True)
                                         AltAlarmReadSet(True)
                                         UstAlarmReadSet(True)

@@ -129,6 +129,21 @@ Public Class ADSLModemTestleri
             Assert.True(Kaydedici.Beklet(Function() f.TxtDosyaAdi.Text = rapor, 30), hat.Kayit())
             Assert.Contains(Kurulum.ToString("dd.MM.yyyy") & "  07:00     ", IO.File.ReadAllText(rapor))
             Assert.StartsWith("VER4", IO.File.ReadAllText(f.HamDosyaAdi.Text))
+            ' "Bilgi Yükle" keeps the alarms read (upper and lower) and "Yükle" (Esel under the upper
+            ' alarm) loads them: read back with the boxes cleared, they are the recorder's again.
+            f.BilgiOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() f.Yukle.Visible), hat.Kayit())
+            Kaydedici.Beklet(Function() False, 1)
+            Assert.Equal({True, True, False}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
+            GetType(Control).GetMethod("OnKeyPress", Her).Invoke(f.Sifre, {New KeyPressEventArgs("1"c)})
+            f.Sifre.Text = "1923" : f.Esel.Text = "200"
+            f.Yukle.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Contains("Kurulum Başarıyla Yapılmıştır.")), hat.Kayit())
+            f.UstAlarmcheck.Checked = False : f.AltAlarmCheck.Checked = False
+            Dim n As Integer = mesaj.Metinler.Count
+            f.LimnigrafOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Skip(n).Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
+            Assert.Equal({True, True, False}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
             f.BaglantiSon.PerformClick()
             Assert.Equal("Bağlantı Kesildi", r.Cells("C16").Value)
             Kapat(f)
