@@ -501,7 +501,7 @@ Partial Public Class ADSLModem
         End If
 
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then
-            D = "C4"
+            D = "B4"
         End If
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = True Then
             D = "74"

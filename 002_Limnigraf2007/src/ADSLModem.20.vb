@@ -260,8 +260,7 @@ Partial Public Class ADSLModem
                     ilk2say1 = Convert.ToInt32(ilk2say, 16)
                     negatif = ""
 
-                    ' The daily minimum is signed like every other level (AnaSayfa1 tests False
-                    ' here, unlike its three siblings).
+                    ' The daily minimum is signed like every other level, as in AnaSayfa1.
                     If eksicek = True Then
                         If Len(ilk2say1) = 5 Then
                             If Mid(ilk2say1, 1, 2) = 65 Then
