@@ -126,7 +126,8 @@ Public Class ADSLModemTestleri
             f.LimnigrafOku.PerformClick()
             Assert.True(Kaydedici.Beklet(Function() "Yok".Equals(r.Cells("C23").Value)), hat.Kayit())
             f.VeriOku.PerformClick()
-            Assert.True(Kaydedici.Beklet(Function() f.TxtDosyaAdi.Text = rapor, 30), hat.Kayit())
+            ' Done when "Aktarmayı Durdur" hides again, after the files are written.
+            Assert.True(Kaydedici.Beklet(Function() f.TxtDosyaAdi.Text = rapor AndAlso Not f.AktarDurdur.Visible, 30), hat.Kayit())
             Assert.Contains(Kurulum.ToString("dd.MM.yyyy") & "  07:00     ", IO.File.ReadAllText(rapor))
             Assert.StartsWith("VER4", IO.File.ReadAllText(f.HamDosyaAdi.Text))
             ' "Bilgi Yükle" keeps the alarms read (upper and lower) and "Yükle" (Esel under the upper
