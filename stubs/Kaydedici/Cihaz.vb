@@ -3,8 +3,6 @@
 ' program sends and parses (AnaSayfa1.3/.6/.10/.12/.14, Anasayfa1.4, 001 AnaSayfa1.7, ADSLModem.5).
 ' This file keeps the recorder's state and builds the frames it answers with.
 Imports System.Collections.Generic
-Imports System.Globalization
-Imports System.IO
 
 Public Class Cihaz
     ' ---- settings, as Limnigrafkur's "D" 1E frame carries them ----
@@ -28,6 +26,7 @@ Public Class Cihaz
     Public Bekleme As Integer = 0            ' minutes from install to the next record slot
     Public SaatFarki As TimeSpan = TimeSpan.Zero   ' device clock minus PC clock
     Public Yeni As Boolean = False           ' a new device answers the settings read with "IND"
+    Public Resetli As Boolean = False        ' reset ("r3") and not set up since: "Is" frames instead of "IS"
     ' ---- alarms ----
     Public ZorlaAlarm As Integer = 0         ' alarm bits forced by an argument or the flag file
     Public UstSifir As DateTime = DateTime.MinValue   ' readings up to these times no longer alarm
@@ -37,7 +36,6 @@ Public Class Cihaz
     Public Ziller As New List(Of DateTime)
     Public Aktarimlar As New List(Of DateTime)
 
-    Public DurumDosyasi As String = Nothing
     Public Const EnCokBayt As Integer = 262144
 
     Public Function Simdi() As DateTime
@@ -166,7 +164,6 @@ Public Class Cihaz
             Case "L"c : AltSifir = simdi : ZorlaAlarm = ZorlaAlarm And Not &H40
             Case "R"c : HizSifir = simdi : ZorlaAlarm = ZorlaAlarm And Not &H20
         End Select
-        Kaydet()
     End Sub
 
     Public Shared Function AlarmHarfleri(harfler As String) As Integer
@@ -210,35 +207,33 @@ Public Class Cihaz
         Kurulum = New DateTime(zaman.Year, zaman.Month, zaman.Day, zaman.Hour, zaman.Minute, 0)
         UstSifir = DateTime.MinValue : AltSifir = DateTime.MinValue : HizSifir = DateTime.MinValue
         Yeni = False
-        Kaydet()
+        Resetli = False
     End Sub
 
     ' The new-password frame: 44 07 newLo newHi 19 19 18 81 cfg.
     Public Sub SifreCercevesiAl(c As Byte())
         Sifre = c(2) Or (CInt(c(3)) << 8)
         Cfg = c(8)
-        Kaydet()
     End Sub
 
-    ' "r3" with the right password: the memory is cleared and recording starts again from now.
+    ' "r3" with the right password: the memory is cleared and recording starts again from now;
+    ' the recorder answers with "Is" frames until new settings are loaded.
     Public Sub HafizaSil()
         Dim s = Simdi()
         Kurulum = New DateTime(s.Year, s.Month, s.Day, s.Hour, s.Minute, 0)
         Bekleme = BeklemeHesapla(Kurulum)
         UstSifir = DateTime.MinValue : AltSifir = DateTime.MinValue : HizSifir = DateTime.MinValue
-        Kaydet()
+        Resetli = True
     End Sub
 
     Public Sub AktarimOldu()
         Aktarimlar.Insert(0, Simdi())
         If Aktarimlar.Count > 5 Then Aktarimlar.RemoveAt(5)
-        Kaydet()
     End Sub
 
     Public Sub ZilCaldi()
         Ziller.Insert(0, Simdi())
         If Ziller.Count > 5 Then Ziller.RemoveAt(5)
-        Kaydet()
     End Sub
 
     ' ---- frames ----
@@ -308,8 +303,10 @@ Public Class Cihaz
         f(i + 2) = CByte(&HA1 + 2 * (boy \ 32768))
     End Sub
 
-    ' "IS" settings frame, 171 bytes, as SetupOku reads it.
-    Public Function AyarCercevesi() As Byte()
+    ' The settings read's answer: the "IS" frame, 171 bytes, as SetupOku reads it; after a reset
+    ' the "Is" frame. hafizaBoyu: the memory's length in bytes.
+    Public Function AyarCercevesi(hafizaBoyu As Integer) As Byte()
+        If Resetli Then Return ResetCercevesi(hafizaBoyu)
         Dim f(170) As Byte
         f(0) = AscB("I") : f(1) = AscB("S") : f(2) = 0 : f(3) = &HA1 : f(4) = 0
         AyarlariKoy(f)
@@ -328,7 +325,7 @@ Public Class Cihaz
             Koy16(f, 143, v) : f(145) = Bcd(simdi.Minute) : f(146) = Bcd(simdi.Hour)
         End If
         Koy(f, 147, Tarih6(SonKayitZamani(), True))
-        HafizaBoyuKoy(f, 153, Hafiza().Length)
+        HafizaBoyuKoy(f, 153, hafizaBoyu)
         f(156) = CByte(AlarmBitleri() And &HFF)
         f(157) = CByte(Pil And &HFF)
         Koy(f, 161, Tarih6(simdi, False))
@@ -337,9 +334,8 @@ Public Class Cihaz
         Return f
     End Function
 
-    ' Download header: "ID" + an "Is" frame with byte 3 = A1 (ResetVeriSetup reads every
-    ' ResetSetupOku index + 2), 173 bytes.
-    Public Function IndirmeBasligi(hafizaBoyu As Integer) As Byte()
+    ' "Is" frame of a reset recorder, 171 bytes, byte 3 = A1, as ResetSetupOku reads it.
+    Private Function ResetCercevesi(hafizaBoyu As Integer) As Byte()
         Dim r(170) As Byte
         r(0) = AscB("I") : r(1) = AscB("s") : r(2) = 0 : r(3) = &HA1 : r(4) = 0
         AyarlariKoy(r)
@@ -348,7 +344,14 @@ Public Class Cihaz
         r(136) = CByte(Cfg And &HFF)
         Koy16(r, 163, SeriNo)
         r(165) = CByte(Tip And &HFF)
-        Dim f(172) As Byte
+        Return r
+    End Function
+
+    ' Download header, 173 bytes: "ID" + the frame the settings read answers with ("IS", read by
+    ' VeriSetup, or after a reset "Is", read by ResetVeriSetup: every index + 2).
+    Public Function IndirmeBasligi(hafizaBoyu As Integer) As Byte()
+        Dim r = AyarCercevesi(hafizaBoyu)
+        Dim f(r.Length + 1) As Byte
         f(0) = AscB("I") : f(1) = AscB("D")
         Array.Copy(r, 0, f, 2, r.Length)
         Return f
@@ -361,70 +364,5 @@ Public Class Cihaz
 
     Private Shared Function AscB(s As String) As Byte
         Return CByte(AscW(s(0)))
-    End Function
-
-    ' ---- optional state file: plain "name=value" lines ----
-
-    Public Sub Kaydet()
-        If String.IsNullOrEmpty(DurumDosyasi) Then Return
-        Dim ic = CultureInfo.InvariantCulture
-        Dim s As New List(Of String) From {
-            "Bolge=" & Bolge, "Havza=" & Havza, "Istasyon=" & Istasyon, "Esel=" & Esel,
-            "OrtUrt=" & OrtUrt, "Aralik=" & Aralik, "Bolen=" & Bolen, "AlarmKodu=" & AlarmKodu,
-            "HizAlarm=" & HizAlarm, "AltAlarm=" & AltAlarm, "UstAlarm=" & UstAlarm, "Cfg=" & Cfg,
-            "Sifre=" & Sifre, "SeriNo=" & SeriNo, "Tip=" & Tip, "Pil=" & Pil,
-            "Kurulum=" & Kurulum.ToString("s", ic), "Bekleme=" & Bekleme,
-            "SaatFarki=" & SaatFarki.Ticks, "Yeni=" & Yeni, "ZorlaAlarm=" & ZorlaAlarm,
-            "UstSifir=" & UstSifir.ToString("s", ic), "AltSifir=" & AltSifir.ToString("s", ic),
-            "HizSifir=" & HizSifir.ToString("s", ic),
-            "Ziller=" & String.Join(",", Ziller.ConvertAll(Function(t) t.ToString("s", ic))),
-            "Aktarimlar=" & String.Join(",", Aktarimlar.ConvertAll(Function(t) t.ToString("s", ic)))}
-        File.WriteAllLines(DurumDosyasi, s)
-    End Sub
-
-    Public Sub Yukle()
-        If String.IsNullOrEmpty(DurumDosyasi) OrElse Not File.Exists(DurumDosyasi) Then Return
-        Dim ic = CultureInfo.InvariantCulture
-        For Each satir In File.ReadAllLines(DurumDosyasi)
-            Dim i = satir.IndexOf("="c)
-            If i < 0 Then Continue For
-            Dim ad = satir.Substring(0, i), d = satir.Substring(i + 1)
-            Select Case ad
-                Case "Bolge" : Bolge = CInt(d)
-                Case "Havza" : Havza = CInt(d)
-                Case "Istasyon" : Istasyon = CInt(d)
-                Case "Esel" : Esel = CInt(d)
-                Case "OrtUrt" : OrtUrt = CInt(d)
-                Case "Aralik" : Aralik = CInt(d)
-                Case "Bolen" : Bolen = CInt(d)
-                Case "AlarmKodu" : AlarmKodu = CInt(d)
-                Case "HizAlarm" : HizAlarm = CInt(d)
-                Case "AltAlarm" : AltAlarm = CInt(d)
-                Case "UstAlarm" : UstAlarm = CInt(d)
-                Case "Cfg" : Cfg = CInt(d)
-                Case "Sifre" : Sifre = CInt(d)
-                Case "SeriNo" : SeriNo = CInt(d)
-                Case "Tip" : Tip = CInt(d)
-                Case "Pil" : Pil = CInt(d)
-                Case "Kurulum" : Kurulum = DateTime.Parse(d, ic)
-                Case "Bekleme" : Bekleme = CInt(d)
-                Case "SaatFarki" : SaatFarki = New TimeSpan(CLng(d))
-                Case "Yeni" : Yeni = CBool(d)
-                Case "ZorlaAlarm" : ZorlaAlarm = CInt(d)
-                Case "UstSifir" : UstSifir = DateTime.Parse(d, ic)
-                Case "AltSifir" : AltSifir = DateTime.Parse(d, ic)
-                Case "HizSifir" : HizSifir = DateTime.Parse(d, ic)
-                Case "Ziller" : Ziller = Zamanlar(d)
-                Case "Aktarimlar" : Aktarimlar = Zamanlar(d)
-            End Select
-        Next
-    End Sub
-
-    Private Shared Function Zamanlar(d As String) As List(Of DateTime)
-        Dim l As New List(Of DateTime)
-        For Each p In d.Split(","c)
-            If p <> "" Then l.Add(DateTime.Parse(p, CultureInfo.InvariantCulture))
-        Next
-        Return l
     End Function
 End Class

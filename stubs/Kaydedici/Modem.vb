@@ -1,12 +1,11 @@
 ' Modem.vb - A STAND-IN FOR A RECORDER DEVICE's GSM MODEM (Hayes AT commands) on the serial line.
 ' Not part of Limnigraf2007. Echo on, verbose answers ("\r\nOK\r\n"), so "AT\r" is answered
 ' "AT\r\r\nOK\r\n" (O, K at bytes 5-6, where ReadTime_Tick looks for a modem).
-'   AT, ATZ, AT&F, ATE0/ATE1, AT+CFUN=.., AT+CSQ, AT+CREG?, other AT..  -> OK
-'   AT+CPIN?        -> +CPIN: SIM PIN  or  +CPIN: READY
+'   AT, AT+CFUN=.., other AT..  -> OK
 '   AT+CPIN=<pin>   -> OK when it is the SIM PIN, else ERROR
 '   ATD<number>     -> CONNECT 9600, then the recorder protocol passes through (ERROR while the SIM
 '                      still wants its PIN)
-'   "+++"           -> back to command mode, OK;  ATO -> CONNECT again;  ATH -> OK (hung up)
+'   "+++"           -> back to command mode, OK;  ATH -> OK (hung up)
 '   ATA             -> answers a ringing call: CONNECT 9600
 ' When the recorder raises an alarm (its readings cross a limit, or the alarm flag file appears) the
 ' modem rings the PC: "\r\nRING\r\n" every 3 s, up to 10 times, until ATA.
@@ -20,7 +19,6 @@ Public Class Modem
 
     Private ReadOnly simPin As String
     Private simHazir As Boolean
-    Private yanki As Boolean = True
     Private bagli As Boolean = False          ' a call is up
     Private veriKipi As Boolean = False       ' bytes go to the recorder
     Private ReadOnly satir As New StringBuilder
@@ -93,25 +91,17 @@ Public Class Modem
     End Sub
 
     Private Sub Komut(metin As String)
-        Dim yankiMetni = If(yanki, metin & vbCr, "")
+        Dim yankiMetni = metin & vbCr
         Dim i = metin.ToUpperInvariant().IndexOf("AT")
         If i < 0 Then
-            If yankiMetni <> "" Then Gonder(yankiMetni)
+            Gonder(yankiMetni)
             Return
         End If
         Dim k = metin.Substring(i + 2).Trim()
         Dim ku = k.ToUpperInvariant()
         Log("<- AT" & k)
         Dim cevap As String
-        If ku = "" OrElse ku = "Z" OrElse ku = "&F" Then
-            If ku <> "" Then yanki = True
-            cevap = Sonuc("OK")
-        ElseIf ku.StartsWith("E") AndAlso ku.Length <= 2 Then
-            yanki = (ku <> "E0")
-            cevap = Sonuc("OK")
-        ElseIf ku = "+CPIN?" Then
-            cevap = Sonuc("+CPIN: " & If(simHazir, "READY", "SIM PIN")) & Sonuc("OK")
-        ElseIf ku.StartsWith("+CPIN=") Then
+        If ku.StartsWith("+CPIN=") Then
             Dim verilen = k.Substring(6).Trim().Trim(""""c)
             If verilen = simPin Then
                 simHazir = True
@@ -119,15 +109,9 @@ Public Class Modem
             Else
                 cevap = Sonuc("ERROR")
             End If
-        ElseIf ku = "+CSQ" Then
-            cevap = Sonuc("+CSQ: 21,0") & Sonuc("OK")
-        ElseIf ku = "+CREG?" Then
-            cevap = Sonuc("+CREG: 0," & If(simHazir, "1", "0")) & Sonuc("OK")
         ElseIf ku.StartsWith("D") Then
             If Not simHazir Then
                 cevap = Sonuc("ERROR")
-            ElseIf ku.EndsWith(";") Then
-                cevap = Sonuc("OK")       ' a voice call: nothing to connect to
             Else
                 Threading.Thread.Sleep(500)
                 cevap = Sonuc("CONNECT 9600")
@@ -137,13 +121,6 @@ Public Class Modem
             If zilSayisi > 0 OrElse (DateTime.Now - sonZil).TotalSeconds < 10 Then
                 cevap = Sonuc("CONNECT 9600")
                 Baglan()
-            Else
-                cevap = Sonuc("NO CARRIER")
-            End If
-        ElseIf ku = "O" Then
-            If bagli Then
-                cevap = Sonuc("CONNECT 9600")
-                veriKipi = True
             Else
                 cevap = Sonuc("NO CARRIER")
             End If
@@ -199,7 +176,6 @@ Public Class Modem
         Dim bitler = Cihaz.AlarmHarfleri(metin)
         If bitler = 0 Then bitler = &H80
         c.ZorlaAlarm = c.ZorlaAlarm Or bitler
-        c.Kaydet()
         log("   alarm flag file: " & bitler.ToString("X2"))
     End Sub
 End Class

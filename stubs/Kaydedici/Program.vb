@@ -8,19 +8,15 @@
 ' Options:
 '   --adres A          TCP address to listen on (default 127.0.0.1)
 '   --port N           TCP port (default 80, the port ADSLModem connects to)
-'   --durum FILE       state file: read at start if present, written after every change
-'   --sifirla          start fresh even if the state file exists
 '   --pin P            the SIM PIN the modem asks for (default 1234)
 '   --pin-yok          the SIM needs no PIN
 '   --kurulum "yyyy-MM-dd HH:mm"   install time (default: 3 days before now, on the hour)
-'   --saat "yyyy-MM-dd HH:mm"      device clock at start (default: the PC clock)
 '   --alarm HLRB       force alarms: H upper (flood), L lower, R fast rise, B battery
 '   --alarm-dosyasi F  when file F appears, its letters (as --alarm; empty = H) raise alarms and,
 '                      in modem mode, the modem rings the PC; F is then removed
 '   --yeni             a new device: the settings read is answered with "IND" until set up
 '   --blok N           data block size in bytes (default 128, at most 1024)
 '   --fark N           cm added to every reading (-300: all below the gauge zero, sent as 65536 + v)
-'   --sessiz           no log on standard error
 Imports System.Collections.Generic
 Imports System.Globalization
 Imports System.IO
@@ -29,11 +25,10 @@ Imports System.Net.Sockets
 Imports System.Threading
 
 Module Program
-    Private sessiz As Boolean = False
     Private alarmDosyaYolu As String = Nothing
 
     Sub Log(s As String)
-        If Not sessiz Then Console.Error.WriteLine(DateTime.Now.ToString("HH:mm:ss.fff") & " " & s)
+        Console.Error.WriteLine(DateTime.Now.ToString("HH:mm:ss.fff") & " " & s)
     End Sub
 
     Function Main(args As String()) As Integer
@@ -41,8 +36,8 @@ Module Program
         Dim kip = args(0).ToLowerInvariant()
         Dim yol As String = Nothing
         Dim adres = "127.0.0.1", port = 80, pin = "1234", pinIstenir = True, blok = 128
-        Dim durum As String = Nothing, sifirla = False, yeni = False, alarm = ""
-        Dim kurulum As String = Nothing, saat As String = Nothing
+        Dim yeni = False, alarm = ""
+        Dim kurulum As String = Nothing
         Dim i = 1
         If (kip = "seri" OrElse kip = "modem") Then
             If args.Length < 2 Then Return Kullanim()
@@ -60,17 +55,13 @@ Module Program
             Select Case a
                 Case "--adres" : adres = deger()
                 Case "--port" : port = CInt(deger())
-                Case "--durum" : durum = deger()
-                Case "--sifirla" : sifirla = True
                 Case "--pin" : pin = deger()
                 Case "--pin-yok" : pinIstenir = False
                 Case "--kurulum" : kurulum = deger()
-                Case "--saat" : saat = deger()
                 Case "--alarm" : alarm = deger()
                 Case "--alarm-dosyasi" : alarmDosyaYolu = deger()
                 Case "--yeni" : yeni = True
                 Case "--blok" : blok = Math.Max(1, Math.Min(1024, CInt(deger())))
-                Case "--sessiz" : sessiz = True
                 Case "--fark" : Cihaz.Fark = CInt(deger())
                 Case Else
                     Console.Error.WriteLine("unknown option: " & a)
@@ -79,9 +70,8 @@ Module Program
             i += 1
         End While
 
-        ' Built-in defaults and the arguments first; a state file, when there is one, overrides them.
-        Dim c As New Cihaz With {.DurumDosyasi = durum, .Yeni = yeni}
-        If saat IsNot Nothing Then c.SaatFarki = Zaman(saat) - DateTime.Now
+        ' Built-in defaults, then the arguments.
+        Dim c As New Cihaz With {.Yeni = yeni}
         If kurulum IsNot Nothing Then
             c.Kurulum = Zaman(kurulum)
             c.Bekleme = If(c.Kurulum.Minute = 0, 0, c.BeklemeHesapla(c.Kurulum))
@@ -90,9 +80,7 @@ Module Program
             c.Kurulum = New DateTime(s.Year, s.Month, s.Day, s.Hour, 0, 0)
             c.Bekleme = 0
         End If
-        If durum IsNot Nothing AndAlso File.Exists(durum) AndAlso Not sifirla Then c.Yukle()
         If alarm <> "" Then c.ZorlaAlarm = c.ZorlaAlarm Or Cihaz.AlarmHarfleri(alarm)
-        c.Kaydet()
         Log("recorder: region " & c.Bolge & ", basin " & c.Havza & ", station " & c.Istasyon & ", serial " & c.SeriNo &
             ", password " & c.Sifre & ", installed " & c.Kurulum.ToString("yyyy-MM-dd HH:mm") & ", period " & c.Periyot() &
             " min, clock " & c.Simdi().ToString("yyyy-MM-dd HH:mm") & ", " & c.Hafiza().Length & " bytes of data")
@@ -156,8 +144,8 @@ Module Program
     Private Function Kullanim() As Integer
         Console.Error.WriteLine("usage: mono Kaydedici.exe seri|modem <device path> [options]" & vbLf &
                                 "       mono Kaydedici.exe tcp [--adres 127.0.0.1] [--port 80] [options]" & vbLf &
-                                "options: --durum FILE --sifirla --pin P --pin-yok --kurulum ""yyyy-MM-dd HH:mm""" & vbLf &
-                                "         --saat ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE --yeni --blok N --fark N --sessiz")
+                                "options: --pin P --pin-yok --kurulum ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE" & vbLf &
+                                "         --yeni --blok N --fark N")
         Return 2
     End Function
 End Module

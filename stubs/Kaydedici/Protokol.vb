@@ -3,13 +3,15 @@
 ' and answers each request with one whole write, as the program reads a reply as one chunk.
 '
 '   wake "A", "1", "C", "T", "R", "D" (alone) -> "IA"
-'   "T4" / "TA"            -> "IS" settings frame (or "IND" for a new device); the program acks "CA"
-'   "D" + byte             -> download header "IDIs..", then one block ("D", count lo, hi, bytes)
-'                             after each "CA", then the end marker "D" 00 00
+'   "T4" / "TA"            -> "IS" settings frame, "Is" after a reset (or "IND" for a new device);
+'                             the program acks "CA"
+'   "D" + byte             -> download header "ID" + that settings frame ("IDIS.." or "IDIs.."),
+'                             then one block ("D", count lo, hi, bytes) after each "CA", then the
+'                             end marker "D" 00 00
 '   "S" 00                 -> "IS" (exactly 2 bytes); password hi, lo -> "CA" / "IN";
-'                             then "D" 1E + 30 bytes (Limnigrafkur) -> "CA"
+'                             then "D" 1E + 30 bytes (Limnigrafkur) -> "CA" ("IS" frames again)
 '   "p1"                   -> "Ip"; old password -> "CA" / "IN"; "D" 07 + 7 bytes -> "CA"
-'   "r3"                   -> "Ir"; password -> "CA" (memory cleared) / "IN"
+'   "r3"                   -> "Ir"; password -> "CA" (memory cleared, "Is" frames) / "IN"
 '   "RH" / "RL" / "RR"     -> that alarm is cleared, "CA"
 ' "C", "T", "R" and "D" both wake the recorder and start two-byte requests ("CA" is the program's
 ' acknowledgement), so a lone one is taken as a wake only when no second byte follows soon.
@@ -154,7 +156,7 @@ Public Class Protokol
                 Uyan() : Istek(b)
             Case "T"c
                 If b = AscW("4"c) OrElse b = AscW("A"c) Then
-                    Yanit(If(cihaz.Yeni, cihaz.YeniCihazCercevesi(), cihaz.AyarCercevesi()))
+                    Yanit(If(cihaz.Yeni, cihaz.YeniCihazCercevesi(), cihaz.AyarCercevesi(cihaz.Hafiza().Length)))
                 Else
                     Uyan() : Istek(b)
                 End If

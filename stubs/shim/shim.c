@@ -14,7 +14,7 @@
  *     with Win32Exception "Access denied" and never calls xdg-open.  Here a document (an existing
  *     regular file without the execute bit, with a document extension) is reported as
  *     executable to access(X_OK), and when Mono then execs it the exec is turned into
- *     "xdg-open <file>", found on PATH (baslat.sh puts stubs/bin first, whose xdg-open is the
+ *     "xdg-open <file>", found on PATH (baslat.sh puts stubs/kabuk first, whose xdg-open is the
  *     stand-in viewer stubs/goruntule).  A missing file still fails as on Windows.
  *
  * Build: gcc -shared -fPIC -O2 -o shim.so shim.c -ldl
@@ -102,9 +102,8 @@ int ioctl(int fd, unsigned long istek, ...)
 
 /* ---------- (b) opening documents ---------- */
 
-static const char *belge_uzantilari[] = {
-    ".txt", ".pdf", ".doc", ".docx", ".xls", ".xlsx", ".csv", ".htm", ".html", ".rtf", NULL
-};
+/* the documents the program opens: its .txt reports and the manual Rendadex5.pdf */
+static const char *belge_uzantilari[] = { ".txt", ".pdf", NULL };
 
 typedef int (*stat_t)(const char *, struct stat *);
 

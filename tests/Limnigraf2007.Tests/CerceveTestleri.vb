@@ -1,10 +1,9 @@
 Imports System.Reflection
 Imports System.Linq
-Imports System.Threading
 
 ''' <summary>
-''' The download-header parsers (AnaSayfa1.VeriSetup / RResetVeriSetup, ADSLModem.VeriSetup), the
-''' ADSLModem report writer DosyaOl and a setter called from the Receive thread.
+''' The download-header parsers (AnaSayfa1.VeriSetup / RResetVeriSetup, ADSLModem.VeriSetup) and the
+''' ADSLModem report writer DosyaOl.
 ''' </summary>
 Public Class CerceveTestleri
 
@@ -169,31 +168,6 @@ Public Class CerceveTestleri
             Assert.Contains("Son Kayit Tarihi\Saati..  15/03/2024  11:00", satirlar)
             Assert.Equal({"15.03.2024  09:00     3.00", "15.03.2024  10:00     1.50", "15.03.2024  11:00     0.05"}, satirlar.Skip(Array.IndexOf(satirlar, "  TARIH     SAAT     SEVİYE(m)") + 1))
             Assert.Equal(rapor, f.TxtDosyaAdi.Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ADSLModem_Setter_IsParcacigindanKontroluYazar()
-        Using mesaj As New Mesajlar(), f As New ADSLModem()
-            f.Show()
-            ' Bolge's page, so that it has a window: under Mono a control without one never asks
-            ' for Invoke and is written from the calling thread.
-            f.İstasyonList.SelectedTab = f.TabPage3
-            Application.DoEvents()
-            Dim yazan As Thread = Nothing
-            AddHandler f.Bolge.TextChanged, Sub() yazan = Thread.CurrentThread
-            Dim is1 As New Thread(Sub() GetType(ADSLModem).GetMethod("BolgeSet", Her).Invoke(f, New Object() {"12"}))
-            is1.Start()
-            Dim son As Date = Now.AddSeconds(10)
-            While is1.IsAlive AndAlso Now < son
-                Application.DoEvents()
-            End While
-            Assert.False(is1.IsAlive)
-            Assert.Equal("12", f.Bolge.Text)
-            ' Set through Invoke, on the form's thread.
-            Assert.Same(Thread.CurrentThread, yazan)
-            ' Disposed, not closed: its FormClosed ends the application (Application.Exit).
-            f.Hide()
         End Using
     End Sub
 

@@ -199,10 +199,15 @@ Public Class DogrudanHatTestleri
             Dim acilan As String = o.Hat.Gunluk & ".acilan"
             Environment.SetEnvironmentVariable("LIMNIGRAF_ACILAN", acilan)
             Dim rapor As String() = o.Indir()
-            ' The raw file: the head fields, then the memory, 3 digits a byte.
+            ' A working recorder's header, "ID" + its "IS" frame, read by VeriSetup: not shown as reset.
+            Assert.Contains("-> 49 44 49 53 ", o.Hat.Kayit())
+            Assert.NotEqual("Reset Edilmiş", f.AnlikSev.Text)
+            Assert.True(f.ResButon.Enabled)
+            ' The raw file: VeriSetup's head ("VER4" and 174 fields), then the memory, 3 digits a byte.
             Assert.Matches("^C:\\Limdat\\01202301\d{3}\.\d\dM$", f.HamDosyaAdi.Text)
             Dim ham As String = IO.File.ReadAllText(f.HamDosyaAdi.Text)
             Assert.StartsWith("VER4", ham)
+            Assert.Equal(4 + 3 * 174 + 3 * bayt, ham.Length)
             Dim bellek As String = Right(ham, 3 * bayt)
             Dim kayit As Func(Of Integer, Double) = Function(k) (Val(Mid(bellek, 3 * k + 1, 3)) * 256 + Val(Mid(bellek, 3 * k + 4, 3))) / 100
             ' The report: a record every hour from the memory's first to its last; each finished
@@ -249,14 +254,13 @@ Public Class DogrudanHatTestleri
             ' Not downloaded yet: refused.
             o.Tikla(f.ResButon, "Limnigrafdan Bilgi Aktarımı Yapınız")
             o.Indir()
-            ' The download leaves the button off; "Bilgi Oku" gives it back.
-            o.BilgiOku()
             f.ResButon.PerformClick()
             o.Bekle(Function() f.ResSifre.Visible)
             Yaz(f.ResSifre, "1923")
             o.Tikla(f.ResButon, "Limnigraf Cihazı Resetlenmiştir.")
+            ' Read again: the recorder answers as a reset one ("Is").
             o.Tikla(f.LimnigrafOku, KurulumAlindi)
-            Assert.Equal("0 Byte", f.HDeger.Text)
+            Assert.Equal({"0 Byte", "Reset Edilmiş", "False"}, {f.HDeger.Text, f.AnlikSev.Text, CStr(f.ResButon.Enabled)})
         End Using
     End Sub
 
