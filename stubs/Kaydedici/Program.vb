@@ -11,6 +11,7 @@
 '   --pin P            the SIM PIN the modem asks for (default 1234)
 '   --pin-yok          the SIM needs no PIN
 '   --kurulum "yyyy-MM-dd HH:mm"   install time (default: 3 days before now, on the hour)
+'   --saat "yyyy-MM-dd HH:mm"      device clock at start (default: the PC clock)
 '   --alarm HLRB       force alarms: H upper (flood), L lower, R fast rise, B battery
 '   --alarm-dosyasi F  when file F appears, its letters (as --alarm; empty = H) raise alarms and,
 '                      in modem mode, the modem rings the PC; F is then removed
@@ -37,7 +38,7 @@ Module Program
         Dim yol As String = Nothing
         Dim adres = "127.0.0.1", port = 80, pin = "1234", pinIstenir = True, blok = 128
         Dim yeni = False, alarm = ""
-        Dim kurulum As String = Nothing
+        Dim kurulum As String = Nothing, saat As String = Nothing
         Dim i = 1
         If (kip = "seri" OrElse kip = "modem") Then
             If args.Length < 2 Then Return Kullanim()
@@ -58,6 +59,7 @@ Module Program
                 Case "--pin" : pin = deger()
                 Case "--pin-yok" : pinIstenir = False
                 Case "--kurulum" : kurulum = deger()
+                Case "--saat" : saat = deger()
                 Case "--alarm" : alarm = deger()
                 Case "--alarm-dosyasi" : alarmDosyaYolu = deger()
                 Case "--yeni" : yeni = True
@@ -72,6 +74,7 @@ Module Program
 
         ' Built-in defaults, then the arguments.
         Dim c As New Cihaz With {.Yeni = yeni}
+        If saat IsNot Nothing Then c.SaatFarki = Zaman(saat) - DateTime.Now
         If kurulum IsNot Nothing Then
             c.Kurulum = Zaman(kurulum)
             c.Bekleme = If(c.Kurulum.Minute = 0, 0, c.BeklemeHesapla(c.Kurulum))
@@ -144,7 +147,7 @@ Module Program
     Private Function Kullanim() As Integer
         Console.Error.WriteLine("usage: mono Kaydedici.exe seri|modem <device path> [options]" & vbLf &
                                 "       mono Kaydedici.exe tcp [--adres 127.0.0.1] [--port 80] [options]" & vbLf &
-                                "options: --pin P --pin-yok --kurulum ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE" & vbLf &
+                                "options: --pin P --pin-yok --kurulum ""yyyy-MM-dd HH:mm"" --saat ""yyyy-MM-dd HH:mm"" --alarm HLRB --alarm-dosyasi FILE" & vbLf &
                                 "         --yeni --blok N --fark N")
         Return 2
     End Function
