@@ -139,7 +139,6 @@ Public Class cDataGridViewPrinter
     ' Cell text at a point (Mono's PostScript printing drops text drawn into a rectangle): 2 points
     ' inside the cell, centred in its height, shortened with "..." when wider than the cell.
     Private Sub HucreYaz(ByVal g As Graphics, ByVal yazi As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
-        If yazi Is Nothing Then yazi = ""
         If g.MeasureString(yazi, f).Width > w - 4 Then
             Do While yazi <> "" AndAlso g.MeasureString(yazi & "...", f).Width > w - 4
                 yazi = yazi.Substring(0, yazi.Length - 1)
