@@ -47,7 +47,8 @@ Public Class cDataGridViewPrinter
     Public Function DrawDataGridView(ByVal e As PrintPageEventArgs) As Boolean
         Dim g As Graphics = e.Graphics
         ' Mono's printing places text in the printer's points, lines in the page unit (its preview
-        ' draws both alike), so a print is drawn in points: 0.72 of the hundredths of an inch.
+        ' draws both alike), so a print is drawn in points: 0.72 of the hundredths of an inch. It
+        ' also draws and measures a font at 96/72 of its size, so a print's fonts are 3/4 of theirs.
         Dim k As Single = 1
         If Not Belge.PrintController.IsPreview Then
             g.PageUnit = GraphicsUnit.Point
@@ -73,17 +74,17 @@ Public Class cDataGridViewPrinter
 
         Dim y As Single = alan.Top
         Dim altSinir As Single = alan.Bottom
-        Dim yaziFont As Font = Izgara.Font
+        Dim yaziFont As Font = BaskiFontu(Izgara.Font, k)
 
         ' Title
         If BaslikVar AndAlso BaslikYazi <> "" Then
-            Dim bFont As Font = IIf(BaslikFont Is Nothing, yaziFont, BaslikFont)
+            Dim bFont As Font = If(BaslikFont Is Nothing, yaziFont, BaskiFontu(BaslikFont, k))
             Dim olcu As SizeF = g.MeasureString(BaslikYazi, bFont)
             Dim h As Single = olcu.Height
             Using firca As New SolidBrush(BaslikRenk)
                 g.DrawString(BaslikYazi, bFont, firca, alan.Left + (alan.Width - olcu.Width) / 2, y)
             End Using
-            y += h + 5
+            y += h + 5 * k
         End If
 
         ' Page number at the bottom
@@ -91,25 +92,26 @@ Public Class cDataGridViewPrinter
             Dim h As Single = yaziFont.GetHeight(g)
             Dim sayfaYazi As String = "Sayfa " & SayfaNo
             g.DrawString(sayfaYazi, yaziFont, Brushes.Black, alan.Left + (alan.Width - g.MeasureString(sayfaYazi, yaziFont).Width) / 2, alan.Bottom - h)
-            altSinir -= h + 5
+            altSinir -= h + 5 * k
         End If
 
         ' Column headers
         Dim basFont As Font = Izgara.ColumnHeadersDefaultCellStyle.Font
-        If basFont Is Nothing Then basFont = yaziFont
-        Dim basYuk As Single = basFont.GetHeight(g) + 6
+        If basFont Is Nothing Then basFont = Izgara.Font
+        basFont = BaskiFontu(basFont, k)
+        Dim basYuk As Single = basFont.GetHeight(g) + 6 * k
         Dim x As Single = solX
         For Each col As DataGridViewColumn In sutunlar
             Dim w As Single = col.Width * oran
             g.FillRectangle(Brushes.LightGray, x, y, w, basYuk)
             g.DrawRectangle(Pens.Black, x, y, w, basYuk)
-            HucreYaz(g, col.HeaderText, basFont, x, y, w, basYuk)
+            HucreYaz(g, col.HeaderText, basFont, x, y, w, basYuk, k)
             x += w
         Next
         y += basYuk
 
         ' Rows, as many as fit (at least one per page so the job always moves on)
-        Dim satirYuk As Single = yaziFont.GetHeight(g) + 6
+        Dim satirYuk As Single = yaziFont.GetHeight(g) + 6 * k
         Dim basilan As Integer = 0
         Do While SiradakiSatir < Izgara.Rows.Count
             Dim satir As DataGridViewRow = Izgara.Rows(SiradakiSatir)
@@ -120,7 +122,7 @@ Public Class cDataGridViewPrinter
                     Dim w As Single = col.Width * oran
                     Dim yazi As String = Convert.ToString(satir.Cells(col.Index).FormattedValue)
                     g.DrawRectangle(Pens.Black, x, y, w, satirYuk)
-                    HucreYaz(g, yazi, yaziFont, x, y, w, satirYuk)
+                    HucreYaz(g, yazi, yaziFont, x, y, w, satirYuk, k)
                     x += w
                 Next
                 y += satirYuk
@@ -136,16 +138,21 @@ Public Class cDataGridViewPrinter
         Return False
     End Function
 
-    ' Cell text at a point (Mono's PostScript printing drops text drawn into a rectangle): 2 points
-    ' inside the cell, centred in its height, shortened with "..." when wider than the cell.
-    Private Sub HucreYaz(ByVal g As Graphics, ByVal yazi As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
-        If g.MeasureString(yazi, f).Width > w - 4 Then
-            Do While yazi <> "" AndAlso g.MeasureString(yazi & "...", f).Width > w - 4
+    Private Function BaskiFontu(ByVal f As Font, ByVal k As Single) As Font
+        If k = 1 Then Return f
+        Return New Font(f.FontFamily, f.Size * 0.75F, f.Style, f.Unit)
+    End Function
+
+    ' Cell text at a point (Mono's PostScript printing drops text drawn into a rectangle): 2/100 inch
+    ' (2 * k points in a print) inside the cell, centred in its height, shortened with "..." when wider than the cell.
+    Private Sub HucreYaz(ByVal g As Graphics, ByVal yazi As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal k As Single)
+        If g.MeasureString(yazi, f).Width > w - 4 * k Then
+            Do While yazi <> "" AndAlso g.MeasureString(yazi & "...", f).Width > w - 4 * k
                 yazi = yazi.Substring(0, yazi.Length - 1)
             Loop
             yazi &= "..."
         End If
-        g.DrawString(yazi, f, Brushes.Black, x + 2, y + (h - f.GetHeight(g)) / 2)
+        g.DrawString(yazi, f, Brushes.Black, x + 2 * k, y + (h - f.GetHeight(g)) / 2)
     End Sub
 
 End Class
