@@ -241,6 +241,7 @@ Partial Public Class ADSLModem
                                 If SifYeni1 = True Then
                                     If StVeri = "IN" Then
                                         AlarmResetle = False
+                                        ZamanAsimi.Enabled = False
                                         SifYeni1 = False
                                         ResSifreSet(Nothing)
                                         YeniSifSet(Nothing)
@@ -422,6 +423,7 @@ Partial Public Class ADSLModem
                                         If SetupKuruldu = False Then
                                             If StVeri = "IN" Then
                                                 AlarmResetle = False
+                                                ZamanAsimi.Enabled = False
                                                 CihazResetle = False
                                                 ResBasla = False
 
@@ -499,6 +501,7 @@ Partial Public Class ADSLModem
 
                                     If StVeri = "IN" Then
                                         SetupKur = False
+                                        ZamanAsimi.Enabled = False
                                         YukleVisSet(False)
                                         SifreSet("")
                                         MsgBox("Şifre Yanlış Şifreyi Kontrol Etdikten Sonra Tekrar Yükleyin.", MsgBoxStyle.Information)

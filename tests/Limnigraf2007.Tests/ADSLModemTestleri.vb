@@ -77,8 +77,10 @@ Public Class ADSLModemTestleri
         Const Klasor As String = "C:\GPRS Online"
         Dim dosya As String = Klasor & "\012-02301-" & Kurulum.ToString("yyMMdd") & ".txt"
         IO.File.Delete(dosya)
-        ' The station's clock an hour behind: its last reading is an hour old.
-        Using hat As Kaydedici = Istasyon("--saat", Now.AddHours(-1).ToString("yyyy-MM-ddTHH:mm")), mesaj As New Mesajlar()
+        ' The station's clock at ten past noon the day after its install, and an hour on for the
+        ' later polls: the readings looked for don't hang on the hour the test runs at.
+        Dim saat As Date = Kurulum.AddHours(30).AddMinutes(10)
+        Using hat As Kaydedici = Istasyon("--saat", saat.ToString("yyyy-MM-ddTHH:mm")), mesaj As New Mesajlar()
             Dim f As ADSLModem = ModemAc("Deneme")
             ' "Zaman Kaydet" keeps the row's minute for the later polls.
             Sec(f, 0)
@@ -93,12 +95,12 @@ Public Class ADSLModemTestleri
             Assert.Matches("^\d\d/\d\d \(\d\d:\d\d\)$", CStr(r.Cells("C14").Value))
             Assert.Contains(Kurulum.ToString("dd.MM.yyyy") & "  07:00     ", IO.File.ReadAllText(dosya))
             Assert.Empty(mesaj.Metinler)
-            ' The station's clock right: the next poll adds the newer reading to the file, and the
-            ' one after, with nothing newer, leaves it as it is.
-            Dim yeni As String = Now.ToString("dd.MM.yyyy  HH:00     ")
+            ' An hour on: the next poll adds the newer reading to the file, and the one after, with
+            ' nothing newer, leaves it as it is.
+            Dim yeni As String = saat.AddHours(1).ToString("dd.MM.yyyy  HH:00     ")
             Assert.DoesNotContain(yeni, IO.File.ReadAllText(dosya))
             hat.Dispose()
-            Using hat2 As Kaydedici = Istasyon()
+            Using hat2 As Kaydedici = Istasyon("--saat", saat.AddHours(1).ToString("yyyy-MM-ddTHH:mm"))
                 Assert.True(Kaydedici.Beklet(Function() hat2.Kayit().Contains("connection closed"), 90), hat2.Kayit())
                 Dim metin As String = IO.File.ReadAllText(dosya)
                 Assert.Contains(yeni, metin)
@@ -147,6 +149,29 @@ Public Class ADSLModemTestleri
             Assert.Equal({True, True, False}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
             f.BaglantiSon.PerformClick()
             Assert.Equal("Bağlantı Kesildi", r.Cells("C16").Value)
+            Kapat(f)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub YanlisSifre_BaglantiAcikKalir()
+        Using hat As Kaydedici = Istasyon(), mesaj As New Mesajlar()
+            Dim f As ADSLModem = ModemAc("Deneme")
+            f.VeriKaydet.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
+            f.İstasyonList.SelectedTab = f.TabPage3
+            f.BilgiOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() f.Yukle.Visible), hat.Kayit())
+            GetType(Control).GetMethod("OnKeyPress", Her).Invoke(f.Sifre, {New KeyPressEventArgs("1"c)})
+            f.Sifre.Text = "1111" : f.Esel.Text = "200"
+            f.Yukle.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Contains("Şifre Yanlış Şifreyi Kontrol Etdikten Sonra Tekrar Yükleyin.")), hat.Kayit())
+            ' Past ZamanAsimi's 20 s the line is still open: the next read is answered.
+            Kaydedici.Beklet(Function() False, 25)
+            Dim n As Integer = mesaj.Metinler.Count
+            f.LimnigrafOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Skip(n).Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
+            f.BaglantiSon.PerformClick()
             Kapat(f)
         End Using
     End Sub
