@@ -144,7 +144,8 @@ Public Class cDataGridViewPrinter
     End Function
 
     ' Cell text at a point (Mono's PostScript printing drops text drawn into a rectangle): 2/100 inch
-    ' (2 * k points in a print) inside the cell, centred in its height, shortened with "..." when wider than the cell.
+    ' (2 * k points in a print) inside the cell, centred in its height, shortened with "..." when
+    ' wider than the cell.
     Private Sub HucreYaz(ByVal g As Graphics, ByVal yazi As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal k As Single)
         If g.MeasureString(yazi, f).Width > w - 4 * k Then
             Do While yazi <> "" AndAlso g.MeasureString(yazi & "...", f).Width > w - 4 * k
