@@ -390,14 +390,14 @@ a654er:
                 Ring4.Text = Rin4
             End If
 
-            If Len(HexVeri(59)) = 1 Then HexVeri(59) = "0" & HexVeri(59)
+            If Len(HexVeri(58)) = 1 Then HexVeri(58) = "0" & HexVeri(58)
             If Len(HexVeri(57)) = 1 Then HexVeri(57) = "0" & HexVeri(57)
             If Len(HexVeri(56)) = 1 Then HexVeri(56) = "0" & HexVeri(56)
             If Len(HexVeri(60)) = 1 Then HexVeri(60) = "0" & HexVeri(60)
             If Len(HexVeri(61)) = 1 Then HexVeri(61) = "0" & HexVeri(61)
 
             Dim Rin5 As String
-            Rin5 = HexVeri(59) & "/" & HexVeri(57) & "/" & HexVeri(56) & "  " & HexVeri(60) & ":" & HexVeri(61)
+            Rin5 = HexVeri(58) & "/" & HexVeri(57) & "/" & HexVeri(56) & "  " & HexVeri(60) & ":" & HexVeri(61)
 
             If Mid(Rin5, 1, 2) = "FF" Then
                 Ring5.Text = ""
