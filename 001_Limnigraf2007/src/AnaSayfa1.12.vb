@@ -92,6 +92,7 @@ Partial Public Class AnaSayfa1
             Else
                 RS485.Text = "Turn Off"
             End If
+            If Len(HexVeri(9)) = 1 Then HexVeri(9) = "0" + HexVeri(9)
             abc = HexVeri(10) + HexVeri(9)
             BeklemeSuresi = Convert.ToInt32(abc, 16)
 
@@ -126,8 +127,8 @@ Partial Public Class AnaSayfa1
             ResButon.Enabled = False
             AnlikSev.Text = "With Reset"
 
-            ' At this point abc still holds the hex text of bytes 23 and 22, not the decimal Esel
-            ' value.
+            ' abc is set to the decimal Esel value of bytes 23 and 22 before the sign check.
+            abc = Esel.Text
             If eksicek = True Then
                 If Len(abc) = 5 Then
                     If Mid(abc, 1, 2) = 65 Then
@@ -144,7 +145,10 @@ Partial Public Class AnaSayfa1
 
             ' Byte 27 packs the alarm flags: bit 7 is the upper alarm, bit 6 the lower and bit 5
             ' the fast alarm, with the low five bits always 10100 in the listed values. Any other
-            ' value, including 14 with no alarm set, leaves all three checkboxes as they were.
+            ' value, including 14 with no alarm set, leaves all three checkboxes cleared.
+            AltAlarmCheck.Checked = False
+            UstAlarmcheck.Checked = False
+            HizliAlarmCheck.Checked = False
             If HexVeri(27) = "D4" Then
                 AltAlarmCheck.Checked = True
                 UstAlarmcheck.Checked = True
