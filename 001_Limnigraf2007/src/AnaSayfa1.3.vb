@@ -43,6 +43,7 @@ Partial Public Class AnaSayfa1
                 Thread.Sleep(200)
                 ' +++ is the Hayes escape to command mode. The 500 ms waits give the modem time to
                 ' respond before ATH hangs up.
+                If SerialPort.IsOpen Then
                 SerialPort.Write("+++AT" & vbCr)
                 Thread.Sleep(500)
                 SerialPort.Write("ATH" & vbCr) ' Cevap verene kadar bekle
@@ -51,6 +52,7 @@ Partial Public Class AnaSayfa1
                 ' AT+CFUN=0.
                 If ModemPort.Text = "COM1" Then
                     SerialPort.Write("AT+CFUN=0" & vbCr)
+                End If
                 End If
                 SerialPort.DtrEnable = False
                 SerialPort.RtsEnable = False
