@@ -130,15 +130,19 @@ Partial Public Class AnaSayfa1
             ' Default unit when the second hex digit of byte 136 is none of 0, 3 or 4.
             Birim.Text = "cm"
 
-            If Mid(HexVeri(136), 2, 1) = 3 Then
+            If Len(HexVeri(136)) = 1 Then
+                HexVeri(136) = "0" + HexVeri(136)
+            End If
+
+            If Mid(HexVeri(136), 2, 1) = "3" Then
                 Birim.Text = "cm"
             End If
 
-            If Mid(HexVeri(136), 2, 1) = 0 Then
+            If Mid(HexVeri(136), 2, 1) = "0" Then
                 Birim.Text = "mm"
             End If
 
-            If Mid(HexVeri(136), 2, 1) = 4 Then
+            If Mid(HexVeri(136), 2, 1) = "4" Then
                 Birim.Text = "2mm"
             End If
 
@@ -261,12 +265,15 @@ Partial Public Class AnaSayfa1
                 ' value.
                 If Mid(vl, 3, 1) = "1" Then
                 Else
+                    If Len(HexVeri(157)) = 1 Then
+                        HexVeri(157) = "0" + HexVeri(157)
+                    End If
                     HexVeri(157) = "1" + HexVeri(157)
                 End If
                 segment = Convert.ToInt32(HexVeri(157), 16)
                 ' Worked example: "0F" becomes "10F" = 271, and 2560 / (1024 - 271) = 3.3997, so
                 ' Label16 shows "3.39".
-                segment = CStr(2560 / (1024 - Val(segment)))
+                segment = Format(2560 / (1024 - Val(segment)), "0.000000")
                 Label16.Text = Mid(segment, 1, 4)
                 ' Drops the separator to get hundredths. "3.39" becomes "339", which is the scale
                 ' the thresholds below use. This assumes one digit before the separator.
