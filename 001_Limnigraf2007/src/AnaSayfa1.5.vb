@@ -301,7 +301,7 @@ Cikarliyok:
                 ilk = ilk + ikinci
                 ikinci = Convert.ToInt32(ilk, 16)
                 ikincimesafe = ""
-                If eksicek = False Then
+                If eksicek = True Then
                     If Len(ikinci) = 5 Then
                         If Mid(ikinci, 1, 2) = 65 Then
                             ikinci = Val(65536) - Val(ikinci)
@@ -412,6 +412,7 @@ komut:
             verioku.Close()
             setupokut = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             veriokut = False
             verioku.Close()
             setupokut = False
@@ -422,8 +423,10 @@ komut:
         veriyaz.Close()
         Verigec = "&B00000000"
         ' Opens the report with the program registered for .txt files.
-        Dim site As Process = Process.Start(OkunanDosyaAd)
-        Mesaj.Visible = True
+        If setupokut = True Then
+            Dim site As Process = Process.Start(OkunanDosyaAd)
+            Mesaj.Visible = True
+        End If
         HamDosyaAdi.Visible = True
         HamDosyaAdi.Text = DosyaAdi
         TxtDosyaAdi.Text = OkunanDosyaAd
