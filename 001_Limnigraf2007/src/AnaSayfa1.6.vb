@@ -8,10 +8,10 @@ Partial Public Class AnaSayfa1
         ReadTime.Enabled = False
         If ButonSecim = "Modem" Then
             Registry.CurrentUser.SetValue("PortNo", ModemPort.Text)
+        Else
+            ' The selected port name is stored as the value PortNo directly under HKEY_CURRENT_USER.
+            Registry.CurrentUser.SetValue("PortNo", PortNo.Text)
         End If
-
-        ' The selected port name is stored as the value PortNo directly under HKEY_CURRENT_USER.
-        Registry.CurrentUser.SetValue("PortNo", PortNo.Text)
     End Sub
 
     ''' <summary>
