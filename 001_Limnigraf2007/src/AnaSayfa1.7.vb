@@ -15,6 +15,7 @@ Partial Public Class AnaSayfa1
 
         If I > 0 And SeriTimesay > 1 Then
             Try
+                zamanasimis = False
                 ' The first seven entries are cleared so that a frame shorter than seven bytes
                 ' does not leave earlier header bytes in place.
                 DecVeri(0) = 0
@@ -120,7 +121,6 @@ Partial Public Class AnaSayfa1
 
             End Try
 
-            zamanasimis = False
             Timeout.Enabled = False
             rc = 0
 
@@ -165,7 +165,6 @@ ustsinirin_ustune_cikmis:
                     While Forsilor <= 999999
 
                         Dosyaveri(Forsilor) = ""
-                        Forsilor = Forsilor + 1
                         Forsilor = Forsilor + 1
                     End While
                 Else
@@ -309,7 +308,7 @@ ustsinirin_ustune_cikmis:
             GunSayisi = Val(304) + Val(Mid(tarih, 1, 2))
         End If
         If Mid(tarih, 4, 2) = "12" Then
-            GunSayisi = Val(335) + Val(Mid(tarih, 1, 2))
+            GunSayisi = Val(334) + Val(Mid(tarih, 1, 2))
         End If
 
 
