@@ -52,6 +52,13 @@ Bas:
             Sonuc = 0
         End If
         ' The offset has to fit one byte, 0 to 255.
+        If Val(Sonuc) > 255 Then
+            Timeout.Enabled = False
+            DataTime.Enabled = False
+            ReadTime.Enabled = False
+            MsgBox("#Error08#  Unable to Load Limnigrafa Information", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim DkFark As Object = New Byte() {"&h" + Hex(Sonuc)}
         Dim Sure As Object = New Byte() {"&h" + Hex(OrtUrt.Text)}
         Dim Ara As Object = New Byte() {"&h" + Hex(Aralik.Text)}
@@ -108,7 +115,7 @@ Bas:
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = False Then NoId = "54"
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = False Then NoId = "D4"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = False Then NoId = "94"
-        If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then NoId = "C4"
+        If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then NoId = "B4"
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = True Then NoId = "74"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = True Then NoId = "34"
         If AltAlarmCheck.Checked = False And UstAlarmcheck.Checked = False And HizliAlarmCheck.Checked = False Then NoId = "14"
