@@ -99,17 +99,17 @@ Partial Public Class AnaSayfa1
         Dim Ortak As String
         Dim kontrol As Boolean = False
 
-        If Val(Bolge.Text) > Val(255) Then
+        If Val(Bolge.Text) > Val(255) Or Val(Bolge.Text) < Val(1) Then
             HataMesaj.SetError(Bolge, "Enter a Number Between 1 to 255")
             kontrol = True
         End If
 
-        If Val(Havza.Text) > Val(255) Then
+        If Val(Havza.Text) > Val(255) Or Val(Havza.Text) < Val(1) Then
             HataMesaj.SetError(Havza, "Enter a Number Between 1 to 255")
             kontrol = True
         End If
 
-        If Val(Istasyom.Text) > Val(65535) Then
+        If Val(Istasyom.Text) > Val(65535) Or Val(Istasyom.Text) < Val(1) Then
             HataMesaj.SetError(Istasyom, "Enter a Number Between 1 to 65535")
             kontrol = True
         End If
@@ -192,8 +192,9 @@ Partial Public Class AnaSayfa1
         Ortak = Val(OrtUrt.Text) * Val(Aralik.Text)
         Ortak = Val(1440) / (Val(Ortak))
 
-        ' A whole quotient of 1440 has at most four characters, so a longer text marks a fraction.
-        If Len(Ortak) > 4 Then
+        ' A whole quotient of 1440 has at most four characters and leaves no remainder, so a longer
+        ' text or a remainder marks a fraction.
+        If Len(Ortak) > 4 Or Val(1440) Mod (Val(OrtUrt.Text) * Val(Aralik.Text)) <> 0 Then
             HataMesaj.SetError(Aralik, "Multiple of MWBI and interval must be dividable to 1440")
             HataMesaj.SetError(OrtUrt, "Multiple of MWBI and interval must be dividable to 1440")
             kontrol = True
