@@ -38,9 +38,10 @@ Partial Public Class Iletisim
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
-            ' Relative name; a failure to start is ignored without any message.
+            ' Relative name; a failure to start is reported to the user.
             Dim p As Process = Process.Start("Rendadex Limnigraph 5.0503.exe")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -50,6 +51,7 @@ Partial Public Class Iletisim
         Try
             Dim p As Process = Process.Start("Rendadex5E.pdf")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
