@@ -27,7 +27,7 @@ Partial Public Class ADSLModem
         If Mid(Yıl, 4, 2) = "09" Then GunSayisi = CStr(Val(243) + Val(Mid(Yıl, 1, 2)))
         If Mid(Yıl, 4, 2) = "10" Then GunSayisi = CStr(Val(273) + Val(Mid(Yıl, 1, 2)))
         If Mid(Yıl, 4, 2) = "11" Then GunSayisi = CStr(Val(304) + Val(Mid(Yıl, 1, 2)))
-        If Mid(Yıl, 4, 2) = "12" Then GunSayisi = CStr(Val(335) + Val(Mid(Yıl, 1, 2)))
+        If Mid(Yıl, 4, 2) = "12" Then GunSayisi = CStr(Val(334) + Val(Mid(Yıl, 1, 2)))
     End Sub
 
     ''' <summary>
@@ -303,7 +303,10 @@ Alta:
         ZamanAsimi.Enabled = False
         IslemYapma = False
         Try
-            sender.Shutdown(SocketShutdown.Both)
+            Try
+                sender.Shutdown(SocketShutdown.Both)
+            Catch exShutdown As SocketException
+            End Try
             sender.Close()
             th.Abort()
         Catch ex As Exception
@@ -331,13 +334,16 @@ Alta:
             Dosyaheceadedi = 0
             datahece = 0
             Dim i As Integer = 0
-            For i = 0 To 999999 Step 2
+            For i = 0 To 999999
                 Dosyaveri(i) = ""
             Next
 
             GPRSVeriAktaracak = False
             Try
-                sender.Shutdown(SocketShutdown.Both)
+                Try
+                    sender.Shutdown(SocketShutdown.Both)
+                Catch exShutdown As SocketException
+                End Try
                 sender.Close()
                 Baglandı = False
             Catch ex As Exception
@@ -366,7 +372,10 @@ Alta:
             ilkSetup.Enabled = False
             ZamanAsimi.Enabled = False
             Try
-                sender.Shutdown(SocketShutdown.Both)
+                Try
+                    sender.Shutdown(SocketShutdown.Both)
+                Catch exShutdown As SocketException
+                End Try
                 sender.Close()
                 Baglandı = False
                 th.Abort()
