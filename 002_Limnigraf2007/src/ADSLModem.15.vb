@@ -583,9 +583,12 @@ Partial Public Class ADSLModem
 
             İstasyonList.SelectedTab = TabPage1
             ' Shutdown comes before Close so both directions are ended first.
-            Me.sender.Shutdown(SocketShutdown.Both)
+            Try
+                Me.sender.Shutdown(SocketShutdown.Both)
+            Catch exShutdown As SocketException
+            End Try
             Me.sender.Close()
-            ' If any step from Shutdown onward throws, the status cell and OnlineSon are skipped,
+            ' If any step from Close onward throws, the status cell and OnlineSon are skipped,
             ' and only the tab switch in the Catch runs.
             th.Abort()
             Liste.Rows(RowDeger).Cells("C16").Value = "Bağlantı Kesildi"
