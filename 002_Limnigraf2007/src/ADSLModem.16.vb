@@ -155,8 +155,8 @@ Partial Public Class ADSLModem
 
         AlarmresSet(False)
 
-        ' Only the first row's IP cell is tested here, not the selected row's.
-        If Liste.Rows(0).Cells("C10").Value = Nothing Then
+        ' The selected row's IP cell is tested here.
+        If Liste.Rows(RowSayi).Cells("C10").Value = Nothing Then
 
             MsgBox("İP Numarasını Kontrol Ediniz.", MsgBoxStyle.Information)
             Online.Enabled = True
@@ -324,18 +324,17 @@ Partial Public Class ADSLModem
         Dim Hata As Boolean = False
 
 
-        ' Only upper bounds are tested for these fields. Val reads leading digits and gives 0 for
-        ' text that does not start with a number. All checks run, so every bad field is flagged at
-        ' once.
-        If Val(Bolge.Text) > Val(255) Then
+        ' Both bounds are tested for these fields. Val reads leading digits and gives 0 for text
+        ' that does not start with a number. All checks run, so every bad field is flagged at once.
+        If Val(Bolge.Text) > Val(255) Or Val(Bolge.Text) < Val(1) Then
             HataMesaj.SetError(Bolge, "1 ile 255 Arasında Bir Değer Olması Gerek")
             Hata = True
         End If
-        If Val(Havza.Text) > Val(255) Then
+        If Val(Havza.Text) > Val(255) Or Val(Havza.Text) < Val(1) Then
             HataMesaj.SetError(Havza, "1 ile 255 Arasında Bir Değer Olması Gerek")
             Hata = True
         End If
-        If Val(Istasyom.Text) > Val(65535) Then
+        If Val(Istasyom.Text) > Val(65535) Or Val(Istasyom.Text) < Val(1) Then
             HataMesaj.SetError(Istasyom, "1 ile 65535 Arasında Bir Değer Olması Gerek")
             Hata = True
         End If
@@ -386,20 +385,19 @@ Partial Public Class ADSLModem
         End If
         ' Zero or empty is refused here, so the division below never divides by zero from these
         ' fields.
-        If Val(OrtUrt.Text) = Val(0) Or OrtUrt.Text = "" Then
+        If Val(OrtUrt.Text) = Val(0) Or OrtUrt.Text = "" Or Val(OrtUrt.Text) > Val(255) Then
             HataMesaj.SetError(OrtUrt, "1 ile 255 Arasında Bir Değer Olması Gerek")
             Hata = True
         End If
-        If Val(Aralik.Text) = Val(0) Or Aralik.Text = "" Then
+        If Val(Aralik.Text) = Val(0) Or Aralik.Text = "" Or Val(Aralik.Text) > Val(255) Then
             HataMesaj.SetError(Aralik, "1 ile 255 Arasında Bir Değer Olması Gerek")
             Hata = True
         End If
-        ' 1440 must split evenly into OrtUrt × Aralik. An integer quotient never exceeds 4
-        ' characters. For 4 × 15 = 60 the quotient is "24" and passes. For 7 × 1 = 7 the quotient
-        ' is "205.714…" and is flagged.
+        ' 1440 must split evenly into OrtUrt × Aralik. For 4 × 15 = 60 the quotient is 24 and
+        ' passes. For 7 × 1 = 7 or 8 × 8 = 64 (22.5) a remainder is left and it is flagged.
         a = Val(OrtUrt.Text) * Val(Aralik.Text)
         a = Val(1440) / Val(a)
-        If Len(a) > 4 Then
+        If Val(1440) Mod (Val(OrtUrt.Text) * Val(Aralik.Text)) <> 0 Then
             HataMesaj.SetError(Aralik, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             HataMesaj.SetError(OrtUrt, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             Hata = True
@@ -572,10 +570,10 @@ Partial Public Class ADSLModem
         If Bitti = True Then
             Bitti = False
             Time.Enabled = False
-            ' The row changes only when C17 is unchecked, and the new index is twice the old. Row
-            ' 0 stays 0, and row 3 becomes 6.
+            ' The row changes only when C17 is unchecked, and moves to the next row, wrapping to
+            ' row 0 after the last.
             If Liste.Rows(RowDeger).Cells("C17").Value = False Then
-                RowDeger = RowDeger + RowDeger
+                RowDeger = (RowDeger + 1) Mod (Liste.Rows.Count - 1)
             End If
             Try
                 Connect()
