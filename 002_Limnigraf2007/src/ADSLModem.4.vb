@@ -215,6 +215,10 @@ Partial Public Class ADSLModem
 
         Try
             Liste.Rows.RemoveAt(RowSayi)
+            ' The later stations' scan times move up one place with their rows.
+            For A As Integer = RowSayi To 1999
+                TaramaZamani(A) = TaramaZamani(A + 1)
+            Next
         Catch ex As Exception
             ' RowSayi holds the clicked row. With no valid selection RemoveAt throws and nothing
             ' is removed.
