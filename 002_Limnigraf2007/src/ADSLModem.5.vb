@@ -153,7 +153,6 @@ Partial Public Class ADSLModem
                                     Do
                                         Dosyaveri(s4) = ""
                                         s4 = s4 + 1
-                                        s4 = s4 + 1
                                     Loop Until s4 > 999999
                                     Exit Do
                                 Else
@@ -1421,7 +1420,7 @@ Partial Public Class ADSLModem
                                     End If
 
 
-                                    If Verim = False Then
+                                    If Verim = False And DecVeri(0) = 73 And DecVeri(1) = 68 And DecVeri(2) = 73 And (DecVeri(3) = 115 Or DecVeri(3) = 116) And DecVeri(5) = 161 Then
                                         Dosyaveri(0) = "VER4"
                                         Dosyaveri(1) = "000"
                                         Dosyaveri(2) = Mid(DecVeri(5), 1, 3)
@@ -1912,7 +1911,6 @@ Partial Public Class ADSLModem
                                     s4 = 0
                                     Do
                                         Dosyaveri(s4) = ""
-                                        s4 = s4 + 1
                                         s4 = s4 + 1
                                     Loop Until s4 > 999999
                                     GPRSVeriAktaracak = False
