@@ -53,7 +53,10 @@ Partial Public Class ADSLModem
         ' or never created.
         Try
             ' Shutdown stops traffic in both directions before Close releases the socket.
-            sender.Shutdown(SocketShutdown.Both)
+            Try
+                sender.Shutdown(SocketShutdown.Both)
+            Catch exShutdown As Exception
+            End Try
             sender.Close()
         Catch ex As Exception
         End Try
