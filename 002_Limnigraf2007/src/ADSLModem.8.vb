@@ -142,9 +142,9 @@ atla1:
                 BirimSet("cm")
 
                 '----------------------------- Limnigraf Rs-485 Baglanacak mı??? ---'
-                If Mid(HexVeri(136), 2, 1) = 3 Then BirimSet("cm")
-                If Mid(HexVeri(136), 2, 1) = 0 Then BirimSet("mm")
-                If Mid(HexVeri(136), 2, 1) = 4 Then BirimSet("2mm")
+                If Mid(HexVeri(136), 2, 1) = "3" Then BirimSet("cm")
+                If Mid(HexVeri(136), 2, 1) = "0" Then BirimSet("mm")
+                If Mid(HexVeri(136), 2, 1) = "4" Then BirimSet("2mm")
 
                 ' Only a first hex digit of "B" turns RS485 on; every other value shows it as off.
                 If Mid(HexVeri(136), 1, 1) = "B" Then
@@ -256,6 +256,7 @@ atla1:
 
 
                     volt = "375"
+                    If Len(HexVeri(157)) = 1 Then HexVeri(157) = "0" & HexVeri(157)
                     If Mid(vdurum, 3, 1) = "1" Then
                     Else
                         ' When this flag is not 1, a leading 1 is prefixed. For two-digit hex that
@@ -266,7 +267,7 @@ atla1:
                     volt = Convert.ToInt32(HexVeri(157), 16)
                     ' With 432 the result is 2560 / (1024 - 432) = 4.3243..., so PilVolt shows
                     ' "4.32".
-                    volt = 2560 / (1024 - Val(volt))
+                    volt = Format(2560 / (1024 - Val(volt)), "0.000000")
                     Call PilVoltSet(Mid(volt, 1, 4))
                     ' Takes the first digit and the two after the separator, e.g. "4.3243" gives
                     ' "432". This assumes a single digit before the separator.
@@ -276,7 +277,8 @@ atla1:
 
 
                     ' The thresholds rise in order and later matches overwrite earlier ones, so
-                    ' the highest one passed wins. At 315 or below no text is set.
+                    ' the highest one passed wins. At 315 or below the lowest text stays.
+                    Call PilDurumSet("Pili Değiştirin")
                     If vdurum > 315 Then Call PilDurumSet("Pili Değiştirin")
                     If vdurum > 325 Then Call PilDurumSet("Kotü")
                     If vdurum > 335 Then Call PilDurumSet("İyi")
@@ -404,11 +406,11 @@ atla1:
                 End If
                 './---------------------Alarm Üst Alt Göster----------------------------!
                 alarmayar = DecVeri(25)
-                ' These boxes are only ever ticked here, never cleared.
+                ' Each box is ticked when its bit is set and cleared when it is clear.
                 alarmayar = LongToBinary(alarmayar, True)
-                If Mid(alarmayar, 3, 1) = "1" Then UstCheckSet(True)
-                If Mid(alarmayar, 4, 1) = "1" Then AltCheckSet(True)
-                If Mid(alarmayar, 5, 1) = "1" Then HizliCheckSet(True)
+                If Mid(alarmayar, 3, 1) = "1" Then UstCheckSet(True) Else UstCheckSet(False)
+                If Mid(alarmayar, 4, 1) = "1" Then AltCheckSet(True) Else AltCheckSet(False)
+                If Mid(alarmayar, 5, 1) = "1" Then HizliCheckSet(True) Else HizliCheckSet(False)
 
                 If Len(HexVeri(29)) = 1 Then HexVeri(29) = "0" & HexVeri(29)
                 degerlerihex = HexVeri(30) & HexVeri(29)
@@ -621,8 +623,6 @@ atla1:
 
                         For i As Integer = 0 To 999999
                             Dosyaveri(i) = ""
-
-                            i = i + 1
                         Next i
                         ' With the transfer flags and counters reset, Tekrar takes over without a
                         ' download.
