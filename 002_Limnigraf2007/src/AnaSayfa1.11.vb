@@ -86,15 +86,15 @@ Partial Public Class AnaSayfa1
         Dim Gonder As String
         I = 0
         SeriTimesay = 0
-        If Val(Bolge.Text) > 255 Then
+        If Val(Bolge.Text) > 255 Or Val(Bolge.Text) < 1 Then
             HataMesaj.SetError(Bolge, "1 ile 255 Arasında Bir Değer Olması Gerek")
             admin = True
         End If
-        If Val(Havza.Text) > 255 Then
+        If Val(Havza.Text) > 255 Or Val(Havza.Text) < 1 Then
             HataMesaj.SetError(Havza, "1 ile 255 Arasında Bir Değer Olması Gerek")
             admin = True
         End If
-        If Val(Istasyom.Text) > 65535 Then
+        If Val(Istasyom.Text) > 65535 Or Val(Istasyom.Text) < 1 Then
             HataMesaj.SetError(Istasyom, "1 ile 65535 Arasında Bir Değer Olması Gerek")
             admin = True
         End If
@@ -143,19 +143,19 @@ Partial Public Class AnaSayfa1
             End If
         End If
         ' An empty or non-numeric entry gives Val = 0, so this also rejects text such as "abc".
-        If Val(OrtUrt.Text) = 0 Or OrtUrt.Text = "" Then
+        If Val(OrtUrt.Text) = 0 Or OrtUrt.Text = "" Or Val(OrtUrt.Text) > 255 Then
             HataMesaj.SetError(OrtUrt, "1 ile 255 Arasında Bir Değer Olması Gerek")
             admin = True
         End If
-        If Val(Aralik.Text) = 0 Or Aralik.Text = "" Then
+        If Val(Aralik.Text) = 0 Or Aralik.Text = "" Or Val(Aralik.Text) > 255 Then
             HataMesaj.SetError(Aralik, "1 ile 255 Arasında Bir Değer Olması Gerek")
             admin = True
         End If
-        ' A whole quotient such as 1440 / (5 × 6) = "48" passes. A quotient such as 1440 / 7 =
-        ' "205.714…" is longer than four characters and is rejected.
+        ' A whole quotient such as 1440 / (5 × 6) = "48" passes. A product that does not divide
+        ' 1440 exactly, such as 7 or 960, is rejected.
         Gonder = Val(OrtUrt.Text) * Val(Aralik.Text)
         Gonder = Val(1440) / Val(Gonder)
-        If Len(Gonder) > 4 Then
+        If 1440 Mod (Val(OrtUrt.Text) * Val(Aralik.Text)) <> 0 Then
             HataMesaj.SetError(Aralik, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             HataMesaj.SetError(OrtUrt, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             admin = True
@@ -167,7 +167,7 @@ Partial Public Class AnaSayfa1
             Exit Sub
 
         End If
-        ' The inputs are locked before the port write, so they stay locked even when the write
+        ' The inputs are locked before the port write and unlocked again when the write
         ' fails.
         UstAlarmcheck.Enabled = False
         AltAlarmCheck.Enabled = False
@@ -197,6 +197,22 @@ Partial Public Class AnaSayfa1
             ReadTime.Enabled = False
             DataTime.Enabled = False
             MsgBox("#HATA09#  Limnigrafa Bilgi Yüklenemedi", MsgBoxStyle.Exclamation)
+            UstAlarmcheck.Enabled = True
+            AltAlarmCheck.Enabled = True
+            HizliAlarmCheck.Enabled = True
+            Birim.Enabled = True
+            RS485.Enabled = True
+            Bolen.ReadOnly = False
+            Bolge.ReadOnly = False
+            Havza.ReadOnly = False
+            Istasyom.ReadOnly = False
+            OrtUrt.ReadOnly = False
+            Aralik.ReadOnly = False
+            Esel.ReadOnly = False
+            UstAlarm.ReadOnly = False
+            AltAlarm.ReadOnly = False
+            HizAlarm.ReadOnly = False
+            Exit Sub
         End Try
 
         BilgiOku.Enabled = True
