@@ -106,6 +106,7 @@ Partial Public Class AnaSayfa1
             End If
 
             'Bekleme (Örnekleme Zamanı)  Süreleri
+            If Len(HexVeri(9)) = 1 Then HexVeri(9) = "0" & HexVeri(9)
             yyy = HexVeri(10) & HexVeri(9)
             BeklemeSuresi = Convert.ToInt32(yyy, 16)
             'Kurulum Bilgileri
@@ -135,7 +136,8 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(22)) = 1 Then HexVeri(22) = "0" & HexVeri(22)
 
             yyy = HexVeri(23) & HexVeri(22)
-            Esel.Text = Convert.ToInt32(yyy, 16)
+            yyy = Convert.ToInt32(yyy, 16)
+            Esel.Text = yyy
 
             'ortalama debi
             OrtUrt.Text = DecVeri(24)
@@ -164,10 +166,11 @@ Partial Public Class AnaSayfa1
             End If
 
             'Alarm Bilgileri
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(27) = "D4" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             ' Byte 27 reads as flags: 80 = upper, 40 = lower, 20 = rate, with 14 set in every
             ' listed value. Only these seven combinations are matched. Any other value, including
-            ' 14 with all flags clear, leaves the three checkboxes unchanged.
+            ' 14 with all flags clear, leaves the three checkboxes cleared.
             If HexVeri(27) = "94" Then AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             If HexVeri(27) = "54" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(27) = "34" Then AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = True
