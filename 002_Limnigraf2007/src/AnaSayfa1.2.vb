@@ -29,6 +29,7 @@ Partial Public Class AnaSayfa1
 
                 ' The +++ escape takes the modem back to command mode. The 500 ms pauses give it
                 ' time to answer before ATH hangs up.
+                If SerialPort.IsOpen Then
                 SerialPort.Write("+++AT" & Chr(13))
                 System.Threading.Thread.Sleep(500)
                 SerialPort.Write("ATH" & Chr(13))
@@ -37,6 +38,7 @@ Partial Public Class AnaSayfa1
                 ' the modem port is COM1.
                 If ModemPort.Text = "COM1" Then
                     SerialPort.Write("AT+CFUN=0" & Chr(13))
+                End If
                 End If
 
                 SerialPort.DtrEnable = False
