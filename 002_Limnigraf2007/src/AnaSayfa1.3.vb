@@ -103,13 +103,16 @@ Partial Public Class AnaSayfa1
             Birim.Text = "cm"
             ' The second hex digit of byte 136 picks the unit: 0 is mm, 3 is cm, 4 is 2mm, and
             ' anything else keeps cm. The first digit B turns RS485 on.
-            If Mid(HexVeri(136), 2, 1) = 3 Then
+            If Len(HexVeri(136)) = 1 Then
+                HexVeri(136) = "0" & HexVeri(136)
+            End If
+            If Mid(HexVeri(136), 2, 1) = "3" Then
                 Birim.Text = "cm"
             End If
-            If Mid(HexVeri(136), 2, 1) = 0 Then
+            If Mid(HexVeri(136), 2, 1) = "0" Then
                 Birim.Text = "mm"
             End If
-            If Mid(HexVeri(136), 2, 1) = 4 Then
+            If Mid(HexVeri(136), 2, 1) = "4" Then
                 Birim.Text = "2mm"
             End If
             If Mid(HexVeri(136), 1, 1) = "B" Then
@@ -198,25 +201,29 @@ Partial Public Class AnaSayfa1
                 DegerTrimD = LongToBinary(DegerTrimD, True)
                 Dim YeniAdet As String
                 YeniAdet = "375"
+                If Len(HexVeri(157)) = 1 Then
+                    HexVeri(157) = "0" & HexVeri(157)
+                End If
                 If Mid(DegerTrimD, 3, 1) = "1" Then
                 Else
                     ' When bit 3 of the binary string is clear, "1" is put in front, which adds
-                    ' 0x100 to a two-digit hex value. A single-digit value such as "7" becomes
-                    ' "17" = 23 instead.
+                    ' 0x100 to a two-digit hex value. A single-digit value such as "7" is padded
+                    ' first, so it becomes "107".
                     HexVeri(157) = "1" & HexVeri(157)
                 End If
                 YeniAdet = Convert.ToInt32(HexVeri(157), 16) ' Sayac degeri 
                 ' The counter is turned into the figure shown as volts: 2560 / (1024 - counter).
                 ' Example: "77" with the bit clear becomes "177" = 375, and 2560 / 649 gives
                 ' 3.944..., shown as "3.94".
-                YeniAdet = 2560 / (1024 - Val(YeniAdet))
+                YeniAdet = Format(2560 / (1024 - Val(YeniAdet)), "0.000000")
                 Label16.Text = Mid(YeniAdet, 1, 4)   ' Volt yazdırma 
                 ' The first digit and the two after the second character are kept, so "3.94"
                 ' becomes "394". This assumes exactly one digit before the separator.
                 YeniAdet = Mid(YeniAdet, 1, 1) & Mid(YeniAdet, 3, 2)
                 PilDurumu.Value = YeniAdet
                 ' Thresholds run in rising order, so the highest one passed sets the text. At 315
-                ' or below Label34 keeps its previous text.
+                ' or below Label34 shows the lowest text.
+                Label34.Text = "Pili Değiştirin"
                 If YeniAdet > 315 Then
                     Label34.Text = "Pili Değiştirin"
                 End If
@@ -315,16 +322,21 @@ Partial Public Class AnaSayfa1
             DegerTrim = DecVeri(25)
             DegerTrim = LongToBinary(DegerTrim, True)
             Verigec = DegerTrim
-            ' These only ever tick the boxes. A box already ticked stays ticked when its bit is
-            ' clear.
+            ' Each box is ticked when its bit is set and cleared when its bit is clear.
             If Mid(DegerTrim, 3, 1) = "1" Then
                 UstAlarmcheck.Checked = True
+            Else
+                UstAlarmcheck.Checked = False
             End If
             If Mid(DegerTrim, 4, 1) = "1" Then
                 AltAlarmCheck.Checked = True
+            Else
+                AltAlarmCheck.Checked = False
             End If
             If Mid(DegerTrim, 5, 1) = "1" Then
                 HizliAlarmCheck.Checked = True
+            Else
+                HizliAlarmCheck.Checked = False
             End If
             ' Üst Alarm 
             If Len(HexVeri(29)) = 1 Then
