@@ -15,8 +15,7 @@ Partial Public Class AnaSayfa1
     ''' </summary>
     Private Sub PortNo_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PortNo.SelectedValueChanged
         ReadTime.Enabled = False
-        If ButonSecim = "Modem" Then Registry.CurrentUser.SetValue("PortNo", ModemPort.Text)
-        Registry.CurrentUser.SetValue("PortNo", PortNo.Text)
+        If ButonSecim = "Modem" Then Registry.CurrentUser.SetValue("PortNo", ModemPort.Text) Else Registry.CurrentUser.SetValue("PortNo", PortNo.Text)
     End Sub
     Private Sub Timeout_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timeout.Tick
         Blok.Visible = False
