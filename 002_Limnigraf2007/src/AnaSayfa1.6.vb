@@ -1520,11 +1520,10 @@ Partial Public Class AnaSayfa1
 
                     End If
 
-                    ' This runs whenever Verim is False. That covers the 161 frames after
-                    ' ResetVeriSetup and also any reply that no check above matched. Layout:
+                    ' This runs only for the 161 frames after ResetVeriSetup. Layout:
                     ' "VER4", "000", byte 5, "001", eight "000" fields, then byte 7 padded to
                     ' three digits at index 12.
-                    If Verim = False Then
+                    If Verim = False And DecVeri(0) = 73 And DecVeri(1) = 68 And DecVeri(2) = 73 And (DecVeri(3) = 115 Or DecVeri(3) = 116) And DecVeri(5) = 161 Then
 
                         Dosyaveri(0) = "VER4"
                         Dosyaveri(1) = "000"
