@@ -37,11 +37,12 @@ Public Class Iletisim
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Launch errors are swallowed, so a missing file shows no message.
+        ' Launch errors are reported to the user with a message.
         Try
             Dim SocketDosyasi As Process
             SocketDosyasi = Process.Start("Rendadex Limnigraph 5.0503.exe")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -50,6 +51,7 @@ Public Class Iletisim
             Dim SocketDosyasi As Process
             SocketDosyasi = Process.Start("Rendadex5.pdf")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
