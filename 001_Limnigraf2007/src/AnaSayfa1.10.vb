@@ -161,7 +161,8 @@ a654er:
 
             ' The accepted values follow single bits: 0x80 ticks the upper alarm, 0x40 the lower
             ' and 0x20 the rapid one, with 0x14 set in every case. Any other value, including 14
-            ' with no alarm bit, leaves the three boxes as they were.
+            ' with no alarm bit, leaves the three boxes cleared.
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(25) = "D4" Then
                 AltAlarmCheck.Checked = True
                 UstAlarmcheck.Checked = True

@@ -110,6 +110,7 @@ Partial Public Class AnaSayfa1
                 End If
             End If
             '++++++++++++++++++++++++++++++++++++
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(28) = "D4" Then
                 AltAlarmCheck.Checked = True
                 UstAlarmcheck.Checked = True

@@ -174,7 +174,8 @@ Partial Public Class ADSLModem
             End If
 
             ' Byte 25 holds the upper, lower and fast-change alarm flags. A value not listed here
-            ' leaves all three checks as they were.
+            ' leaves all three checks cleared.
+            UstCheckSet(False) : AltCheckSet(False) : HizliCheckSet(False)
             If HexVeri(25) = "D4" Then
                 UstCheckSet(True) : AltCheckSet(True) : HizliCheckSet(False)
             End If

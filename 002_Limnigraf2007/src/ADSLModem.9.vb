@@ -109,6 +109,7 @@ Partial Class ADSLModem
             End If
 
             'A Grup Veriler Yazılıyor
+            UstCheckSet(False) : AltCheckSet(False) : HizliCheckSet(False)
             If HexVeri(28) = "D4" Then 'röle
                 UstCheckSet(True)
                 AltCheckSet(True)

@@ -116,7 +116,8 @@ Partial Public Class AnaSayfa1
             End If
 
             ' Only these seven exact strings are recognised. Any other value, including lowercase
-            ' hex, leaves all three checkboxes as they were. No entry clears all three.
+            ' hex, leaves all three checkboxes cleared.
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(25) = "D4" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             If HexVeri(25) = "94" Then AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             If HexVeri(25) = "54" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False

@@ -161,7 +161,8 @@ Partial Public Class AnaSayfa1
 
             ' The top three bits of HexVeri(28) hold the switches over a fixed low part of 14: 80
             ' is the upper alarm, 40 the lower and 20 the fast alarm. Any value outside these
-            ' seven, including 14 with all off, leaves the check boxes as they were.
+            ' seven, including 14 with all off, leaves the check boxes cleared.
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(28) = "D4" Then
                 AltAlarmCheck.Checked = True
                 UstAlarmcheck.Checked = True
