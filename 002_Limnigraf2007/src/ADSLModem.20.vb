@@ -385,6 +385,7 @@ Bitis:
             sw2.Close()
             setupokut = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             veriokut = False
             sw2.Close()
             setupokut = False
@@ -396,8 +397,10 @@ Bitis:
 
 
         ' Opens the report with the program associated with .txt files.
-        Dim myprocess As Process = System.Diagnostics.Process.Start(raporDosyaAdi)
-        MesajSet(True)
+        If setupokut = True Then
+            Dim myprocess As Process = System.Diagnostics.Process.Start(raporDosyaAdi)
+            MesajSet(True)
+        End If
         HamDosyaAdi1Set(True)
         HamDosyaAdiSet(DosyaAdi)
 

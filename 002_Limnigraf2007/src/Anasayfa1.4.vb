@@ -435,6 +435,7 @@ Bitis:
             sw2.Close()
             setupokut = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             veriokut = False
             sw2.Close()
             setupokut = False
@@ -446,8 +447,10 @@ Bitis:
 
 
         ' Opens the report with the program associated with .txt files.
-        Dim myprocess As Process = System.Diagnostics.Process.Start(raporDosyaAdi)
-        Mesaj.Visible = True
+        If setupokut = True Then
+            Dim myprocess As Process = System.Diagnostics.Process.Start(raporDosyaAdi)
+            Mesaj.Visible = True
+        End If
         HamDosyaAdi.Visible = True
         HamDosyaAdi.Text = DosyaAdi
 
