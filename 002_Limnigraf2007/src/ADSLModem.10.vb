@@ -90,6 +90,7 @@ Partial Public Class ADSLModem
             ' Only the first hex digit of byte 138 is tested. A "B" there shows RS485 as on.
             If Mid(HexVeri(138), 1, 1) = "B" Then RS485Set("Açık") Else RS485Set("Kapalı")
 
+            If Len(HexVeri(9)) = 1 Then HexVeri(9) = "0" & HexVeri(9)
             Dim Bekle As String = HexVeri(10) & HexVeri(9)
             BeklemeSuresi = Convert.ToInt32(Bekle, 16)
 
@@ -135,8 +136,9 @@ Partial Public Class ADSLModem
             End If
 
 
-            ' Byte 27 carries the alarm flags. Only the listed values change the three checkboxes.
-            ' Any other value leaves them as they were before.
+            ' Byte 27 carries the alarm flags. Only the listed values tick the three checkboxes.
+            ' Any other value leaves them cleared.
+            UstCheckSet(False) : AltCheckSet(False) : HizliCheckSet(False)
             If HexVeri(27) = "D4" Then
                 UstCheckSet(True)
                 AltCheckSet(True)

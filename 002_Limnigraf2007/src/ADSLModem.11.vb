@@ -151,7 +151,8 @@ Partial Public Class ADSLModem
                 HexVeri(25) = "0" + HexVeri(25)
             End If
             Dim Eslestir As String = HexVeri(26) + HexVeri(25)
-            Call EselSet(Convert.ToInt32(Eslestir, 16))
+            Eslestir = Convert.ToInt32(Eslestir, 16)
+            Call EselSet(Eslestir)
             Call OrtUrtSet(DecVeri(27))
             Call AralikSet(DecVeri(28))
             Call BolenSet(DecVeri(36))
@@ -174,7 +175,8 @@ Partial Public Class ADSLModem
                 End If
             End If
                 ' HexVeri(30) selects which alarm types are ticked: upper, lower or fast. A code
-                ' not listed here leaves the three check boxes as they were.
+                ' not listed here leaves the three check boxes cleared.
+                Call UstCheckSet(False) : AltCheckSet(False) : HizliCheckSet(False)
                 If HexVeri(30) = "D4" Then
                     Call UstCheckSet(True)
                     Call AltCheckSet(True)

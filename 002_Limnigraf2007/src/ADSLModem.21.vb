@@ -67,9 +67,9 @@ Partial Public Class ADSLModem
             './---------------------------------Ekran ayarları-------------------!
             BirimSet("cm")
 
-            If Mid(HexVeri(138), 2, 1) = 3 Then BirimSet("cm")
-            If Mid(HexVeri(138), 2, 1) = 0 Then BirimSet("mm")
-            If Mid(HexVeri(138), 2, 1) = 4 Then BirimSet("2mm")
+            If Mid(HexVeri(138), 2, 1) = "3" Then BirimSet("cm")
+            If Mid(HexVeri(138), 2, 1) = "0" Then BirimSet("mm")
+            If Mid(HexVeri(138), 2, 1) = "4" Then BirimSet("2mm")
 
             If Mid(HexVeri(138), 1, 1) = "B" Then
                 RS485Set("Açık")
@@ -139,18 +139,20 @@ Partial Public Class ADSLModem
                 vdurum = LongToBinary(vdurum, True)
 
                 volt = "375"
+                If Len(HexVeri(159)) = 1 Then HexVeri(159) = "0" & HexVeri(159)
                 If Mid(vdurum, 3, 1) = "1" Then
                 Else
                     HexVeri(159) = "1" & HexVeri(159)
                 End If
 
                 volt = Convert.ToInt32(HexVeri(159), 16)
-                volt = 2560 / (1024 - Val(volt))
+                volt = Format(2560 / (1024 - Val(volt)), "0.000000")
                 PilVoltSet(Mid(volt, 1, 4))
                 vdurum = Mid(volt, 1, 1) & Mid(volt, 3, 2)
 
                 PilDurumuSet(vdurum)
 
+                PilDurumSet("Pili Değiştirin")
                 If vdurum > 315 Then PilDurumSet("Pili Değiştirin")
                 If vdurum > 325 Then PilDurumSet("Kotü")
                 If vdurum > 335 Then PilDurumSet("İyi")
@@ -214,9 +216,9 @@ Partial Public Class ADSLModem
             './---------------------Alarm Üst Alt Göster----------------------------!
             alarmayar = DecVeri(27)
             alarmayar = LongToBinary(alarmayar, True)
-            If Mid(alarmayar, 3, 1) = "1" Then UstCheckSet(True)
-            If Mid(alarmayar, 4, 1) = "1" Then AltCheckSet(True)
-            If Mid(alarmayar, 5, 1) = "1" Then HizliCheckSet(True)
+            If Mid(alarmayar, 3, 1) = "1" Then UstCheckSet(True) Else UstCheckSet(False)
+            If Mid(alarmayar, 4, 1) = "1" Then AltCheckSet(True) Else AltCheckSet(False)
+            If Mid(alarmayar, 5, 1) = "1" Then HizliCheckSet(True) Else HizliCheckSet(False)
 
             If Len(HexVeri(31)) = 1 Then HexVeri(31) = "0" & HexVeri(31)
             degerlerihex = HexVeri(32) & HexVeri(31)

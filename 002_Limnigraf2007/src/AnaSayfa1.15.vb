@@ -113,7 +113,8 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(25)) = 1 Then HexVeri(25) = "0" & HexVeri(25)
 
             yyy = HexVeri(26) & HexVeri(25)
-            Esel.Text = Convert.ToInt32(yyy, 16)
+            yyy = Convert.ToInt32(yyy, 16)
+            Esel.Text = yyy
 
             'ortalama debi
             OrtUrt.Text = DecVeri(27)
@@ -140,6 +141,7 @@ Partial Public Class AnaSayfa1
             End If
 
             'Alarm Bilgileri
+            AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
             If HexVeri(30) = "D4" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             If HexVeri(30) = "94" Then AltAlarmCheck.Checked = False : UstAlarmcheck.Checked = True : HizliAlarmCheck.Checked = False
             If HexVeri(30) = "54" Then AltAlarmCheck.Checked = True : UstAlarmcheck.Checked = False : HizliAlarmCheck.Checked = False
@@ -421,15 +423,17 @@ Partial Public Class AnaSayfa1
                 DegerTrimD = LongToBinary(DegerTrimD, True)
                 Dim YeniAdet As String
                 YeniAdet = "375"
+                If Len(HexVeri(159)) = 1 Then HexVeri(159) = "0" & HexVeri(159)
                 If Mid(DegerTrimD, 3, 1) = "1" Then
                 Else
                     HexVeri(159) = "1" & HexVeri(159)
                 End If
                 YeniAdet = Convert.ToInt32(HexVeri(159), 16) ' Sayac degeri
-                YeniAdet = 2560 / (1024 - Val(YeniAdet))
+                YeniAdet = Format(2560 / (1024 - Val(YeniAdet)), "0.000000")
                 Label16.Text = Mid(YeniAdet, 1, 4)   ' Volt yazdırma
                 YeniAdet = Mid(YeniAdet, 1, 1) & Mid(YeniAdet, 3, 2)
                 PilDurumu.Value = YeniAdet
+                Label34.Text = "Pili Değiştirin"
                 If YeniAdet > 315 Then Label34.Text = "Pili Değiştirin"
                 If YeniAdet > 325 Then Label34.Text = "Kotü"
                 If YeniAdet > 335 Then Label34.Text = "İyi"
@@ -496,9 +500,9 @@ Partial Public Class AnaSayfa1
             DegerTrim = DecVeri(27)
             DegerTrim = LongToBinary(DegerTrim, True)
             Verigec = DegerTrim
-            If Mid(DegerTrim, 3, 1) = "1" Then UstAlarmcheck.Checked = True
-            If Mid(DegerTrim, 4, 1) = "1" Then AltAlarmCheck.Checked = True
-            If Mid(DegerTrim, 5, 1) = "1" Then HizliAlarmCheck.Checked = True
+            If Mid(DegerTrim, 3, 1) = "1" Then UstAlarmcheck.Checked = True Else UstAlarmcheck.Checked = False
+            If Mid(DegerTrim, 4, 1) = "1" Then AltAlarmCheck.Checked = True Else AltAlarmCheck.Checked = False
+            If Mid(DegerTrim, 5, 1) = "1" Then HizliAlarmCheck.Checked = True Else HizliAlarmCheck.Checked = False
             ' Üst Alarm
             If Len(HexVeri(31)) = 1 Then HexVeri(31) = "0" & HexVeri(31)
             DegerTrim = HexVeri(32) & HexVeri(31)
