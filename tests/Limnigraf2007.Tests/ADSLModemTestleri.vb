@@ -50,7 +50,11 @@ Public Class ADSLModemTestleri
 
     <Fact>
     Public Sub IstasyonListesi_KaydedilirVeYuklenir()
-        Dim f As ADSLModem = ModemAc("Birinci", "Ikinci", "Ucuncu")
+        Dim f As ADSLModem = ModemAc("Birinci", "Ikinci", "Ucuncu", "Dorduncu")
+        ' Minutes kept with "Zaman Kaydet" move with their station when a row above is deleted.
+        Sec(f, 3)
+        Liste(f).Rows(3).Cells("C22").Value = "9"
+        f.IstasyonEkle.PerformClick()
         ' The picked row is deleted and the rest numbered anew.
         Sec(f, 1)
         f.Kaydet.PerformClick()
@@ -65,8 +69,9 @@ Public Class ADSLModemTestleri
         Dim g As New ADSLModem()
         g.Show()
         Dim r As DataGridViewRow = Liste(g).Rows(1)
-        Assert.Equal({"Birinci", "Ucuncu"}, Liste(g).Rows.Cast(Of DataGridViewRow).Where(Function(s) Not s.IsNewRow).Select(Function(s) CStr(s.Cells("C2").Value)))
+        Assert.Equal({"Birinci", "Ucuncu", "Dorduncu"}, Liste(g).Rows.Cast(Of DataGridViewRow).Where(Function(s) Not s.IsNewRow).Select(Function(s) CStr(s.Cells("C2").Value)))
         Assert.Equal({"2", "127.0.0.1", "True", "7"}, {CStr(r.Cells("C1").Value), CStr(r.Cells("C10").Value), CStr(r.Cells("C17").Value), CStr(r.Cells("C22").Value)})
+        Assert.Equal("9", CStr(Liste(g).Rows(2).Cells("C22").Value))
         Assert.Equal("C:\GPRS Liste", g.KlasorAdi.Text)
         Assert.True(g.DataCheck.Checked)
         Kapat(g)

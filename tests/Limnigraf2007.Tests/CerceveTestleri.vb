@@ -142,6 +142,30 @@ Public Class CerceveTestleri
         End Using
     End Sub
 
+    ' A settings read with no alarm set (code 14) clears the boxes an earlier device ticked.
+    <Fact>
+    Public Sub AnaSayfa1_SetupOku_AlarmsizCihazKutulariTemizler()
+        Dim c As Byte() = IdIsCercevesi(New Dictionary(Of String, String)).Skip(2).ToArray()
+        c(25) = &H14
+        Using f As New AnaSayfa1()
+            f.UstAlarmcheck.Checked = True : f.AltAlarmCheck.Checked = True : f.HizliAlarmCheck.Checked = True
+            Coz(f, c, AddressOf f.SetupOku)
+            Assert.Equal({False, False, False}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
+        End Using
+    End Sub
+
+    ' The raw file's name carries the install day of the year: 12 December is day 346.
+    <Theory>
+    <InlineData(GetType(AnaSayfa1))>
+    <InlineData(GetType(ADSLModem))>
+    Public Sub Gunhesapla_AralikGununinSirasi(ByVal tip As Type)
+        Using f As Form = CType(Activator.CreateInstance(tip), Form)
+            tip.GetField("GunSayisi", Her).SetValue(f, "12/12/26")
+            tip.GetMethod("gunhesapla", Her).Invoke(f, Nothing)
+            Assert.Equal("346", CStr(tip.GetField("GunSayisi", Her).GetValue(f)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ADSLModem_DosyaOl_HamVeRaporDosyasiniYazar()
         IO.Directory.CreateDirectory("C:\Limdat")
