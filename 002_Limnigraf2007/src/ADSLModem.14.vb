@@ -357,26 +357,26 @@ Partial Public Class ADSLModem
     Private Sub Limnigrafkur()
 
         Dim aralikDeger As Byte() = {30}
-        Dim stealth As Byte() = {&H0}
-        Dim flash As Byte() = {7}
-        Dim schuppen As Byte() = {8}
-        Dim wellen As Byte() = {8}
-        Dim Havzadegeralt As Byte()
-        Dim flo As Byte()
-        Dim Gleichnerreihe, Gleichnerreihee As String
-        Dim Altduktsecde As Byte()
-        Dim limited As Byte()
+        Dim Limniadress As Byte() = {&H0}
+        Dim Limninet As Byte() = {7}
+        Dim LimnimJogJogOku As Byte() = {8}
+        Dim Limnim36JogOku As Byte() = {8}
+        Dim Havza_Adress As Byte()
+        Dim Bolge_Adress As Byte()
+        Dim IkiMinSure, IkiMin As String
+        Dim IkiMinAdr As Byte()
+        Dim OrtUrtAdress As Byte()
         Dim B, D, C As String
         Dim Kalan As String
-        Dim Hasbek, Hint As Byte()
-        Dim Stringer As Byte()
-        Dim Dataausgabe As Byte()
-        Dim Tant, Tunt As Byte()
-        Dim Hou, Hor As Byte()
-        Dim Hel, Het As Byte()
-        Dim Does, Dose As Byte()
-        Dim Wellington As Byte()
-        Dim Greenland As Byte()
+        Dim Address2, Address1 As Byte()
+        Dim Limnimbirim As Byte()
+        Dim AlarmTip As Byte()
+        Dim HizAlarmHigh, HizAlarmLow As Byte()
+        Dim UstAlarmHigh, UstAlarmLow As Byte()
+        Dim AltAlarmHigh, AltAlarmLow As Byte()
+        Dim Eselhigh, Eselow As Byte()
+        Dim HucreAdress As Byte()
+        Dim BolenAdress As Byte()
         Dim day As Byte()
         Dim month As Byte()
         Dim year As Byte()
@@ -384,7 +384,7 @@ Partial Public Class ADSLModem
         Dim hour As Byte()
         Dim DW As Byte()
         Dim second As Byte()
-        Dim tuh As Integer
+        Dim AddSay As Integer
         Dim o As Integer
 
         Dim dayc, monthc, yearc, minutec, hourc, DWC, secondc As String
@@ -392,54 +392,54 @@ Partial Public Class ADSLModem
         ' Each "&h" + Hex(...) string is converted to one Byte, so these fields must be 0 to 255.
         ' A larger or non-numeric value throws here, before the Try, so the error dialog below is
         ' not shown.
-        flo = New Byte() {"&h" + Hex(Bolge.Text)}
-        Havzadegeralt = New Byte() {"&h" + Hex(Havza.Text)}
+        Bolge_Adress = New Byte() {"&h" + Hex(Bolge.Text)}
+        Havza_Adress = New Byte() {"&h" + Hex(Havza.Text)}
 
         'Ölçüm Aralığı
-        Gleichnerreihe = Val(OrtUrt.Text) * Val(Aralik.Text)
-        Gleichnerreihee = Gleichnerreihe
+        IkiMinSure = Val(OrtUrt.Text) * Val(Aralik.Text)
+        IkiMin = IkiMinSure
 
         Kalan = Now.Minute
-        If Gleichnerreihe < 60 Then
-            If Gleichnerreihee > 1 Then 'Günlük değer girildiğinde sıfır
+        If IkiMinSure < 60 Then
+            If IkiMin > 1 Then 'Günlük değer girildiğinde sıfır
 
                 Do
-                    tuh = tuh + 1
+                    AddSay = AddSay + 1
                     ' Each pass subtracts the interval from the current minute until the result
                     ' goes negative; the size of that negative number is the minutes left to the
                     ' next interval boundary. Example: minute 47, interval 10 gives 37, 27, 17, 7,
                     ' -3, so 3 is sent. On an exact boundary (minute 40) the result is 10, not 0.
-                    Kalan = Val(Kalan) - Val(Gleichnerreihee)
-                Loop Until Mid(Kalan, 1, 1) = "-" Or tuh = 1000
+                    Kalan = Val(Kalan) - Val(IkiMin)
+                Loop Until Mid(Kalan, 1, 1) = "-" Or AddSay = 1000
 
                 o = Len(Kalan)
                 o = o - 1
-                Gleichnerreihee = Mid(Kalan, 2, o)
+                IkiMin = Mid(Kalan, 2, o)
             Else
-                Gleichnerreihee = 0 'Gunluk deger icin
+                IkiMin = 0 'Gunluk deger icin
             End If
         Else
             ' For intervals of an hour or more, the offset is the interval minus the current
             ' minute. Example: 60 at minute 47 gives 13.
-            Gleichnerreihee = Val(Gleichnerreihee) - Val(Now.Minute)
+            IkiMin = Val(IkiMin) - Val(Now.Minute)
         End If
         ' The cap of 1000 passes ends the loop if the subtraction never goes negative, and the
         ' offset is then sent as 0.
-        If tuh = 1000 Then
-            Gleichnerreihee = 0
+        If AddSay = 1000 Then
+            IkiMin = 0
         End If
-        If Gleichnerreihee = "" Then
-            Gleichnerreihee = 0
+        If IkiMin = "" Then
+            IkiMin = 0
         End If
-        Altduktsecde = New Byte() {"&h" + Hex(Gleichnerreihee)}
+        IkiMinAdr = New Byte() {"&h" + Hex(IkiMin)}
 
-        limited = New Byte() {"&h" + Hex(OrtUrt.Text)}
+        OrtUrtAdress = New Byte() {"&h" + Hex(OrtUrt.Text)}
 
         'Obere basamak aralığı
-        Wellington = New Byte() {"&h" + Hex(Aralik.Text)}
+        HucreAdress = New Byte() {"&h" + Hex(Aralik.Text)}
 
         'loglimit min max ölçüm sayısı
-        Greenland = New Byte() {"&H" + Hex(Bolen.Text)}
+        BolenAdress = New Byte() {"&H" + Hex(Bolen.Text)}
 
         'İstasyon no
         D = Hex(Istasyom.Text)
@@ -465,8 +465,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Hasbek = New Byte() {"&h" + C}
-        Hint = New Byte() {"&h" + B}
+        Address2 = New Byte() {"&h" + C}
+        Address1 = New Byte() {"&h" + B}
 
         ''''''
         If RSDeger = "Kapalı" Then
@@ -484,7 +484,7 @@ Partial Public Class ADSLModem
                 D = "B4"
             End If
         End If
-        Stringer = New Byte() {"&H" + D}
+        Limnimbirim = New Byte() {"&H" + D}
         ''''''''
         'Alarm ayarları
         If AltAlarmCheck.Checked = True And UstAlarmcheck.Checked = True And HizliAlarmCheck.Checked = True Then
@@ -514,7 +514,7 @@ Partial Public Class ADSLModem
             D = "14"
         End If
 
-        Dataausgabe = New Byte() {"&H" + D}
+        AlarmTip = New Byte() {"&H" + D}
 
         ''''''''''''''
         'Hızlı Yük Alarmi
@@ -541,8 +541,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Tant = New Byte() {"&h" + C}
-        Tunt = New Byte() {"&h" + B}
+        HizAlarmHigh = New Byte() {"&h" + C}
+        HizAlarmLow = New Byte() {"&h" + B}
         ''''''''''''
 
         'Üst  alarm
@@ -569,8 +569,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Hou = New Byte() {"&h" + C}
-        Hor = New Byte() {"&h" + B}
+        UstAlarmHigh = New Byte() {"&h" + C}
+        UstAlarmLow = New Byte() {"&h" + B}
         ''''''''''''''''
 
         'Alt  alarm
@@ -597,8 +597,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Hel = New Byte() {"&h" + C}
-        Het = New Byte() {"&h" + B}
+        AltAlarmHigh = New Byte() {"&h" + C}
+        AltAlarmLow = New Byte() {"&h" + B}
         ''''''''''''''''''''''''''''''
         'Esel Alarm
         D = Hex(Esel.Text)
@@ -624,8 +624,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Does = New Byte() {"&h" + C}
-        Dose = New Byte() {"&h" + B}
+        Eselhigh = New Byte() {"&h" + C}
+        Eselow = New Byte() {"&h" + B}
         ''''''''''''''''''''''''''
         'Aktif zaman istampası
         dayc = Now.Day
@@ -667,16 +667,16 @@ Partial Public Class ADSLModem
             Gonder()
 
             'Hızlı Yükselme Alarmı
-            msg = Tant
+            msg = HizAlarmHigh
             Gonder()
 
-            msg = Tunt
+            msg = HizAlarmLow
             Gonder()
 
-            msg = Altduktsecde
+            msg = IkiMinAdr
             Gonder()
 
-            msg = stealth
+            msg = Limniadress
             Gonder()
 
             'gerçek yil değeri
@@ -712,70 +712,70 @@ Partial Public Class ADSLModem
             '--------Ap No-----------------------------------------
 
             'ap no
-            msg = flo
+            msg = Bolge_Adress
             Gonder()
 
             'ap no
-            msg = Havzadegeralt
+            msg = Havza_Adress
             Gonder()
 
             'istasyon no
-            msg = Hasbek
+            msg = Address2
             Gonder()
 
-            msg = Hint
+            msg = Address1
             Gonder()
 
             'Esel alarm
-            msg = Does
+            msg = Eselhigh
             Gonder()
 
-            msg = Dose
+            msg = Eselow
             Gonder()
             Thread.Sleep(100)
 
-            msg = limited
+            msg = OrtUrtAdress
             Gonder()
 
             'obere basamak aralığı
-            msg = Wellington
+            msg = HucreAdress
             Gonder()
 
-            msg = wellen
+            msg = Limnim36JogOku
             Gonder()
 
             'Setup Data 
-            msg = Dataausgabe
+            msg = AlarmTip
             Gonder()
 
-            msg = stealth
+            msg = Limniadress
             Gonder()
 
             'Alt alarm
-            msg = Hel
+            msg = AltAlarmHigh
             Gonder()
 
-            msg = Het
+            msg = AltAlarmLow
             Gonder()
 
             'Üst alarm
-            msg = Hou
+            msg = UstAlarmHigh
             Gonder()
 
-            msg = Hor
+            msg = UstAlarmLow
             Gonder()
             Thread.Sleep(100)
             'Loglimit min max ölçüm sayısı
-            msg = Greenland
+            msg = BolenAdress
             Gonder()
 
-            msg = flash
+            msg = Limninet
             Gonder()
-            msg = schuppen
+            msg = LimnimJogJogOku
             Gonder()
 
             'Çözünürlük(mm)
-            msg = Stringer
+            msg = Limnimbirim
             Gonder()
             ' The timeout timer and SetupKur are set only after every byte has gone out. If Gonder
             ' throws, the timer is stopped instead.
