@@ -357,10 +357,10 @@ Partial Public Class ADSLModem
     Private Sub Limnigrafkur()
 
         Dim aralikDeger As Byte() = {30}
-        Dim Limniadress As Byte() = {&H0}
-        Dim Limninet As Byte() = {7}
-        Dim LimnimJogJogOku As Byte() = {8}
-        Dim Limnim36JogOku As Byte() = {8}
+        Dim Sabit00 As Byte() = {&H0}
+        Dim Sabit07 As Byte() = {7}
+        Dim Sabit08 As Byte() = {8}
+        Dim Sabit08Ara As Byte() = {8}
         Dim Havza_Adress As Byte()
         Dim Bolge_Adress As Byte()
         Dim IkiMinSure, IkiMin As String
@@ -371,10 +371,10 @@ Partial Public Class ADSLModem
         Dim Address2, Address1 As Byte()
         Dim Limnimbirim As Byte()
         Dim AlarmTip As Byte()
-        Dim HizAlarmHigh, HizAlarmLow As Byte()
-        Dim UstAlarmHigh, UstAlarmLow As Byte()
-        Dim AltAlarmHigh, AltAlarmLow As Byte()
-        Dim Eselhigh, Eselow As Byte()
+        Dim HizAlarmLow, HizAlarmHigh As Byte()
+        Dim UstAlarmLow, UstAlarmHigh As Byte()
+        Dim AltAlarmLow, AltAlarmHigh As Byte()
+        Dim Eselow, Eselhigh As Byte()
         Dim HucreAdress As Byte()
         Dim BolenAdress As Byte()
         Dim day As Byte()
@@ -541,8 +541,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        HizAlarmHigh = New Byte() {"&h" + C}
-        HizAlarmLow = New Byte() {"&h" + B}
+        HizAlarmLow = New Byte() {"&h" + C}
+        HizAlarmHigh = New Byte() {"&h" + B}
         ''''''''''''
 
         'Üst  alarm
@@ -569,8 +569,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        UstAlarmHigh = New Byte() {"&h" + C}
-        UstAlarmLow = New Byte() {"&h" + B}
+        UstAlarmLow = New Byte() {"&h" + C}
+        UstAlarmHigh = New Byte() {"&h" + B}
         ''''''''''''''''
 
         'Alt  alarm
@@ -597,8 +597,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        AltAlarmHigh = New Byte() {"&h" + C}
-        AltAlarmLow = New Byte() {"&h" + B}
+        AltAlarmLow = New Byte() {"&h" + C}
+        AltAlarmHigh = New Byte() {"&h" + B}
         ''''''''''''''''''''''''''''''
         'Esel Alarm
         D = Hex(Esel.Text)
@@ -624,8 +624,8 @@ Partial Public Class ADSLModem
             B = "00"
         End If
 
-        Eselhigh = New Byte() {"&h" + C}
-        Eselow = New Byte() {"&h" + B}
+        Eselow = New Byte() {"&h" + C}
+        Eselhigh = New Byte() {"&h" + B}
         ''''''''''''''''''''''''''
         'Aktif zaman istampası
         dayc = Now.Day
@@ -667,16 +667,16 @@ Partial Public Class ADSLModem
             Gonder()
 
             'Hızlı Yükselme Alarmı
-            msg = HizAlarmHigh
+            msg = HizAlarmLow
             Gonder()
 
-            msg = HizAlarmLow
+            msg = HizAlarmHigh
             Gonder()
 
             msg = IkiMinAdr
             Gonder()
 
-            msg = Limniadress
+            msg = Sabit00
             Gonder()
 
             'gerçek yil değeri
@@ -727,10 +727,10 @@ Partial Public Class ADSLModem
             Gonder()
 
             'Esel alarm
-            msg = Eselhigh
+            msg = Eselow
             Gonder()
 
-            msg = Eselow
+            msg = Eselhigh
             Gonder()
             Thread.Sleep(100)
 
@@ -741,37 +741,37 @@ Partial Public Class ADSLModem
             msg = HucreAdress
             Gonder()
 
-            msg = Limnim36JogOku
+            msg = Sabit08Ara
             Gonder()
 
             'Setup Data 
             msg = AlarmTip
             Gonder()
 
-            msg = Limniadress
+            msg = Sabit00
             Gonder()
 
             'Alt alarm
-            msg = AltAlarmHigh
-            Gonder()
-
             msg = AltAlarmLow
             Gonder()
 
-            'Üst alarm
-            msg = UstAlarmHigh
+            msg = AltAlarmHigh
             Gonder()
 
+            'Üst alarm
             msg = UstAlarmLow
+            Gonder()
+
+            msg = UstAlarmHigh
             Gonder()
             Thread.Sleep(100)
             'Loglimit min max ölçüm sayısı
             msg = BolenAdress
             Gonder()
 
-            msg = Limninet
+            msg = Sabit07
             Gonder()
-            msg = LimnimJogJogOku
+            msg = Sabit08
             Gonder()
 
             'Çözünürlük(mm)

@@ -12,15 +12,15 @@ Partial Public Class AnaSayfa1
     Private Sub Limnigrafkur()
 
         Dim Limnigraf_adress As Object = New Byte() {30}
-        Dim Limniadress As Object = New Byte() {CByte("&H00")}
+        Dim Sabit00 As Object = New Byte() {CByte("&H00")}
         Dim Hex1 As String
         Dim Hex2 As String
         Dim AddSay As Integer
         Dim dilim As String
         Dim baskasay As String
-        Dim Limninet As Object = New Byte() {7}
-        Dim LimnimJogJogOku As Object = New Byte() {8}
-        Dim Limnim36JogOku As Object = New Byte() {8}
+        Dim Sabit07 As Object = New Byte() {7}
+        Dim Sabit08 As Object = New Byte() {8}
+        Dim Sabit08Ara As Object = New Byte() {8}
 
         ' Formatting a number as hex and parsing it back yields the same number. Bolge, Havza,
         ' OrtUrt, Aralik and Bolen must therefore be 0 to 255, or CByte throws before the Try
@@ -136,10 +136,9 @@ Partial Public Class AnaSayfa1
             Hex1 = "00"
         End If
 
-        ' The names are reversed here: the "High" byte holds Hex2, the lower-order byte, and it is
-        ' sent first. The same holds for UstAlarm, AltAlarm and Esel.
-        Dim HizAlarmHigh As Object = New Byte() {CByte("&h" & Hex2)}
-        Dim HizAlarmLow As Object = New Byte() {CByte("&h" & Hex1)}
+        ' The low byte (Hex2) is sent first. The same holds for UstAlarm, AltAlarm and Esel.
+        Dim HizAlarmLow As Object = New Byte() {CByte("&h" & Hex2)}
+        Dim HizAlarmHigh As Object = New Byte() {CByte("&h" & Hex1)}
         '********************************************************************
         dilim = Hex(UstAlarm.Text)
         If Len(dilim) = 4 Then
@@ -159,8 +158,8 @@ Partial Public Class AnaSayfa1
             Hex1 = "00"
         End If
 
-        Dim UstAlarmHigh As Object = New Byte() {CByte("&h" & Hex2)}
-        Dim UstAlarmLow As Object = New Byte() {CByte("&h" & Hex1)}
+        Dim UstAlarmLow As Object = New Byte() {CByte("&h" & Hex2)}
+        Dim UstAlarmHigh As Object = New Byte() {CByte("&h" & Hex1)}
         '********************************************************************
         dilim = Hex(AltAlarm.Text)
         If Len(dilim) = 4 Then
@@ -180,8 +179,8 @@ Partial Public Class AnaSayfa1
             Hex1 = "00"
         End If
 
-        Dim AltAlarmHigh As Object = New Byte() {CByte("&h" & Hex2)}
-        Dim AltAlarmLow As Object = New Byte() {CByte("&h" & Hex1)}
+        Dim AltAlarmLow As Object = New Byte() {CByte("&h" & Hex2)}
+        Dim AltAlarmHigh As Object = New Byte() {CByte("&h" & Hex1)}
         '********************************************************************
         dilim = Hex(Esel.Text)
         If Len(dilim) = 4 Then
@@ -201,8 +200,8 @@ Partial Public Class AnaSayfa1
             Hex1 = "00"
         End If
 
-        Dim Eselhigh As Object = New Byte() {CByte("&h" & Hex2)}
-        Dim Eselow As Object = New Byte() {CByte("&h" & Hex1)}
+        Dim Eselow As Object = New Byte() {CByte("&h" & Hex2)}
+        Dim Eselhigh As Object = New Byte() {CByte("&h" & Hex1)}
         '********************************************************************
         Dim ledurum As Object = New Byte
         Dim DateDay As String = Now.Day
@@ -233,10 +232,10 @@ Partial Public Class AnaSayfa1
             ' on the byte order.
             SerialPort.Write("D")
             SerialPort.Write(Limnigraf_adress, 0, 1)
-            SerialPort.Write(HizAlarmHigh, 0, 1)
             SerialPort.Write(HizAlarmLow, 0, 1)
+            SerialPort.Write(HizAlarmHigh, 0, 1)
             SerialPort.Write(IkiMinAdr, 0, 1)
-            SerialPort.Write(Limniadress, 0, 1)
+            SerialPort.Write(Sabit00, 0, 1)
             SerialPort.Write(DateYearAdress, 0, 1)
             SerialPort.Write(DateMonthAdress, 0, 1)
             SerialPort.Write(DateDayAdress, 0, 1)
@@ -256,8 +255,8 @@ Partial Public Class AnaSayfa1
             ' The station number is sent low byte first, then high byte.
             SerialPort.Write(Address2, 0, 1)
             SerialPort.Write(Address1, 0, 1)
-            SerialPort.Write(Eselhigh, 0, 1)
             SerialPort.Write(Eselow, 0, 1)
+            SerialPort.Write(Eselhigh, 0, 1)
             '********************************************************************
             SeriTimesay = 0
             For SeriTimesay = 1 To 999
@@ -265,21 +264,21 @@ Partial Public Class AnaSayfa1
             '********************************************************************
             SerialPort.Write(OrtUrtAdress, 0, 1)
             SerialPort.Write(HucreAdress, 0, 1)
-            SerialPort.Write(Limnim36JogOku, 0, 1)
+            SerialPort.Write(Sabit08Ara, 0, 1)
             SerialPort.Write(AlarmTip, 0, 1)
-            SerialPort.Write(Limniadress, 0, 1)
-            SerialPort.Write(AltAlarmHigh, 0, 1)
+            SerialPort.Write(Sabit00, 0, 1)
             SerialPort.Write(AltAlarmLow, 0, 1)
-            SerialPort.Write(UstAlarmHigh, 0, 1)
+            SerialPort.Write(AltAlarmHigh, 0, 1)
             SerialPort.Write(UstAlarmLow, 0, 1)
+            SerialPort.Write(UstAlarmHigh, 0, 1)
             '********************************************************************
             SeriTimesay = 0
             For SeriTimesay = 1 To 999
             Next SeriTimesay
             '********************************************************************
             SerialPort.Write(BolenAdress, 0, 1)
-            SerialPort.Write(Limninet, 0, 1)
-            SerialPort.Write(LimnimJogJogOku, 0, 1)
+            SerialPort.Write(Sabit07, 0, 1)
+            SerialPort.Write(Sabit08, 0, 1)
             SerialPort.Write(Limnimbirim, 0, 1)
 
             '********************************************************************
