@@ -39,23 +39,23 @@ Partial Public Class AnaSayfa1
             '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             If Len(HexVeri(101)) = 1 Then HexVeri(101) = "0" & HexVeri(101)
             Hex = HexVeri(102) & HexVeri(101)
-            Dim Koefisient As Integer
-            If HexVeri(103) = "A1" Then Koefisient = 0
-            If HexVeri(103) = "A3" Then Koefisient = 1
-            If HexVeri(103) = "A5" Then Koefisient = 2
-            If HexVeri(103) = "A7" Then Koefisient = 3
-            If HexVeri(103) = "A9" Then Koefisient = 4
-            If HexVeri(103) = "AB" Then Koefisient = 5
-            If HexVeri(103) = "AD" Then Koefisient = 6
-            If HexVeri(103) = "AF" Then Koefisient = 7
+            Dim Sayfa As Integer
+            If HexVeri(103) = "A1" Then Sayfa = 0
+            If HexVeri(103) = "A3" Then Sayfa = 1
+            If HexVeri(103) = "A5" Then Sayfa = 2
+            If HexVeri(103) = "A7" Then Sayfa = 3
+            If HexVeri(103) = "A9" Then Sayfa = 4
+            If HexVeri(103) = "AB" Then Sayfa = 5
+            If HexVeri(103) = "AD" Then Sayfa = 6
+            If HexVeri(103) = "AF" Then Sayfa = 7
             ' Byte 103 carries the memory bank as A1, A3 ... AF, counting 0 to 7, and each bank
             ' adds 32768 bytes. A value not in that list leaves the bank at 0.
-            Koefisient = Val(Koefisient) * 32768
+            Sayfa = Val(Sayfa) * 32768
             '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             HafizaDur = Convert.ToInt32(Hex, 16)
             ' Memory used is bank × 32768 plus the 16-bit count from bytes 102:101. For example A3
             ' with 12 34 gives 32768 + 4660 = 37428 bytes.
-            HafizaDur = Val(HafizaDur) + Val(Koefisient)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             '-----------------------------------------------

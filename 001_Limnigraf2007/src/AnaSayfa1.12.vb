@@ -15,7 +15,7 @@ Partial Public Class AnaSayfa1
         VeriReset = True
 
         Dim abc As String
-        Dim koltuk As Integer
+        Dim Sayfa As Integer
         Try
             Bolge.Text = DecVeri(18)
             Havza.Text = DecVeri(19)
@@ -41,23 +41,23 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(100)) = 1 Then HexVeri(100) = "0" & HexVeri(100)
             abc = HexVeri(101) + HexVeri(100)
             ' Byte 102 picks a 32768-byte bank: A1 gives 0 and each step of 2 up to AF gives 7.
-            ' Any other value leaves koltuk at 0.
-            If HexVeri(102) = "A1" Then koltuk = 0
-            If HexVeri(102) = "A3" Then koltuk = 1
-            If HexVeri(102) = "A5" Then koltuk = 2
-            If HexVeri(102) = "A5" Then koltuk = 2
-            If HexVeri(102) = "A7" Then koltuk = 3
-            If HexVeri(102) = "A9" Then koltuk = 4
-            If HexVeri(102) = "AB" Then koltuk = 5
-            If HexVeri(102) = "AD" Then koltuk = 6
-            If HexVeri(102) = "AF" Then koltuk = 7
+            ' Any other value leaves Sayfa at 0.
+            If HexVeri(102) = "A1" Then Sayfa = 0
+            If HexVeri(102) = "A3" Then Sayfa = 1
+            If HexVeri(102) = "A5" Then Sayfa = 2
+            If HexVeri(102) = "A5" Then Sayfa = 2
+            If HexVeri(102) = "A7" Then Sayfa = 3
+            If HexVeri(102) = "A9" Then Sayfa = 4
+            If HexVeri(102) = "AB" Then Sayfa = 5
+            If HexVeri(102) = "AD" Then Sayfa = 6
+            If HexVeri(102) = "AF" Then Sayfa = 7
 
-            koltuk = Val(koltuk) * 32768
+            Sayfa = Val(Sayfa) * 32768
 
             ' The used memory is the bank offset plus the 16-bit count in bytes 101:100. For
             ' example, A3 with 101 = "2" and 100 = "10" gives 32768 + 0x210 = 33296 bytes.
             HafizaDur = Convert.ToInt32(abc, 16)
-            HafizaDur = Val(HafizaDur) + Val(koltuk)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text + " Byte"
             ' The ProgressBar throws if the value is outside its Minimum..Maximum. That throw

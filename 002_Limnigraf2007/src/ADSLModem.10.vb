@@ -45,23 +45,23 @@ Partial Public Class ADSLModem
             End If
             If Len(HexVeri(100)) = 1 Then HexVeri(100) = "0" & HexVeri(100)
             Dim hafizadhex As String = HexVeri(101) & HexVeri(100)
-            Dim hafizatyp As Integer
+            Dim Sayfa As Integer
             ' Byte 102 picks a 32768-byte bank (A1 = 0 through AF = 7) that is added to the 16-bit
             ' offset. Any other value counts as bank 0.
-            If HexVeri(102) = "A1" Then hafizatyp = 0
-            If HexVeri(102) = "A3" Then hafizatyp = 1
-            If HexVeri(102) = "A5" Then hafizatyp = 2
-            If HexVeri(102) = "A5" Then hafizatyp = 2
-            If HexVeri(102) = "A7" Then hafizatyp = 3
-            If HexVeri(102) = "A9" Then hafizatyp = 4
-            If HexVeri(102) = "AB" Then hafizatyp = 5
-            If HexVeri(102) = "AD" Then hafizatyp = 6
-            If HexVeri(102) = "AF" Then hafizatyp = 7
+            If HexVeri(102) = "A1" Then Sayfa = 0
+            If HexVeri(102) = "A3" Then Sayfa = 1
+            If HexVeri(102) = "A5" Then Sayfa = 2
+            If HexVeri(102) = "A5" Then Sayfa = 2
+            If HexVeri(102) = "A7" Then Sayfa = 3
+            If HexVeri(102) = "A9" Then Sayfa = 4
+            If HexVeri(102) = "AB" Then Sayfa = 5
+            If HexVeri(102) = "AD" Then Sayfa = 6
+            If HexVeri(102) = "AF" Then Sayfa = 7
 
             ' For example, A3 with an offset of "100" (256) gives 32768 + 256 = 33024.
-            hafizatyp = Val(hafizatyp) * 32768
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(hafizadhex, 16)
-            HafizaDur = Val(HafizaDur) + Val(hafizatyp)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HafizaDSet(HafizaDur)
 
             ' Builds on the text HafizaD holds now, not on HafizaDur, so it has to come after the

@@ -7,7 +7,7 @@ Partial Public Class ADSLModem
     ''' names and dates DosyaOl needs, as ResetVeriSetup does for the reset headers.
     ''' </summary>
     Public Sub VeriSetup()
-        Dim alarmdurum As Integer
+        Dim Sayfa As Integer
         Dim alarmdurum1 As String
         Dim alarmayar As String
         Dim degerlerihex As String
@@ -36,18 +36,18 @@ Partial Public Class ADSLModem
             If Len(HexVeri(155)) = 1 Then HexVeri(155) = "0" & HexVeri(155)
             degerlerihex = HexVeri(156) & HexVeri(155)
 
-            If HexVeri(157) = "A1" Then alarmdurum = 0
-            If HexVeri(157) = "A3" Then alarmdurum = 1
-            If HexVeri(157) = "A5" Then alarmdurum = 2
-            If HexVeri(157) = "A7" Then alarmdurum = 3
-            If HexVeri(157) = "A9" Then alarmdurum = 4
-            If HexVeri(157) = "AB" Then alarmdurum = 5
-            If HexVeri(157) = "AD" Then alarmdurum = 6
-            If HexVeri(157) = "AF" Then alarmdurum = 7
-            alarmdurum = Val(alarmdurum) * 32768
+            If HexVeri(157) = "A1" Then Sayfa = 0
+            If HexVeri(157) = "A3" Then Sayfa = 1
+            If HexVeri(157) = "A5" Then Sayfa = 2
+            If HexVeri(157) = "A7" Then Sayfa = 3
+            If HexVeri(157) = "A9" Then Sayfa = 4
+            If HexVeri(157) = "AB" Then Sayfa = 5
+            If HexVeri(157) = "AD" Then Sayfa = 6
+            If HexVeri(157) = "AF" Then Sayfa = 7
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(degerlerihex, 16)
 
-            HafizaDur = Val(HafizaDur) + Val(alarmdurum)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HafizaDSet(HafizaDur)
             ' Reads back the text HafizaDSet just wrote, so the two calls stay in this order.
             HafizaDSet(HafizaD.Text & " Byte")

@@ -13,7 +13,7 @@ Partial Public Class ADSLModem
     ''' </summary>
     Public Sub ResetSetupOku()
         Dim birlesikhafizagerekli As String
-        Dim birlestirme As Integer
+        Dim Sayfa As Integer
         Try
             BolgeSet(DecVeri(16))
             HavzaSet(DecVeri(17))
@@ -58,39 +58,39 @@ Partial Public Class ADSLModem
             ' Free memory is bytes 99 (high) and 98 (low), plus a 32768-byte bank number taken
             ' from byte 100.
             birlesikhafizagerekli = HexVeri(99) & HexVeri(98)
-            ' Byte 100 values A1, A3 … AF map to banks 0 to 7. Any other value leaves birlestirme
+            ' Byte 100 values A1, A3 … AF map to banks 0 to 7. Any other value leaves Sayfa
             ' at 0, because it is a local that starts at 0 on each call.
             If HexVeri(100) = "A1" Then
-                birlestirme = 0
+                Sayfa = 0
             End If
             If HexVeri(100) = "A3" Then
-                birlestirme = 1
+                Sayfa = 1
             End If
             If HexVeri(100) = "A5" Then
-                birlestirme = 2
+                Sayfa = 2
             End If
             If HexVeri(100) = "A7" Then
-                birlestirme = 3
+                Sayfa = 3
             End If
             If HexVeri(100) = "A9" Then
-                birlestirme = 4
+                Sayfa = 4
             End If
             If HexVeri(100) = "AB" Then
-                birlestirme = 5
+                Sayfa = 5
             End If
             If HexVeri(100) = "AD" Then
-                birlestirme = 6
+                Sayfa = 6
             End If
             If HexVeri(100) = "AF" Then
-                birlestirme = 7
+                Sayfa = 7
             End If
             ' For example, byte 100 "A3" with bytes 99/98 "12"/"34" gives 0x1234 + 1 × 32768 =
             ' 4660 + 32768 = 37428. The largest result is 7 × 32768 + 65535 = 294911, which fits
             ' in an Integer.
-            birlestirme = Val(birlestirme) * 32768
+            Sayfa = Val(Sayfa) * 32768
 
             HafizaDur = Convert.ToInt32(birlesikhafizagerekli, 16)
-            HafizaDur = Val(HafizaDur) + Val(birlestirme)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HafizaDSet(HafizaDur)
             ' This reads back the text that HafizaDSet just wrote, so the two calls must stay in
             ' this order.

@@ -12,7 +12,7 @@ Partial Public Class ADSLModem
     ''' handled by the outer Catch.
     ''' </summary>
     Private Sub SetupOku()
-        Dim alarmdurum As Integer
+        Dim Sayfa As Integer
         Dim alarmdurum1 As String
         Dim alarmayar As String
 
@@ -104,20 +104,20 @@ atla1:
                 degerlerihex = HexVeri(154) & HexVeri(153)
 
                 ' Byte 155 supplies the high part of the memory counter: A1..AF map to 0..7. Any
-                ' other value leaves alarmdurum at 0.
-                If HexVeri(155) = "A1" Then alarmdurum = 0
-                If HexVeri(155) = "A3" Then alarmdurum = 1
-                If HexVeri(155) = "A5" Then alarmdurum = 2
-                If HexVeri(155) = "A7" Then alarmdurum = 3
-                If HexVeri(155) = "A9" Then alarmdurum = 4
-                If HexVeri(155) = "AB" Then alarmdurum = 5
-                If HexVeri(155) = "AD" Then alarmdurum = 6
-                If HexVeri(155) = "AF" Then alarmdurum = 7
+                ' other value leaves Sayfa at 0.
+                If HexVeri(155) = "A1" Then Sayfa = 0
+                If HexVeri(155) = "A3" Then Sayfa = 1
+                If HexVeri(155) = "A5" Then Sayfa = 2
+                If HexVeri(155) = "A7" Then Sayfa = 3
+                If HexVeri(155) = "A9" Then Sayfa = 4
+                If HexVeri(155) = "AB" Then Sayfa = 5
+                If HexVeri(155) = "AD" Then Sayfa = 6
+                If HexVeri(155) = "AF" Then Sayfa = 7
                 ' For example, "A3" with bytes 154/153 = "1234" gives 1*32768 + 4660 = 37428.
-                alarmdurum = Val(alarmdurum) * 32768
+                Sayfa = Val(Sayfa) * 32768
                 HafizaDur = Convert.ToInt32(degerlerihex, 16)
 
-                HafizaDur = Val(HafizaDur) + Val(alarmdurum)
+                HafizaDur = Val(HafizaDur) + Val(Sayfa)
                 ' GeciciHafiza keeps the plain number, because HafizaD gets " Byte" appended on
                 ' the next lines.
                 GeciciHafiza = HafizaDur

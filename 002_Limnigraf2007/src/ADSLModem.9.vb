@@ -10,7 +10,7 @@ Partial Class ADSLModem
     Public Sub RResetSetupOku()
         Try
             Dim tarih As String
-            Dim pil As Integer
+            Dim Sayfa As Integer
             Dim a As String
             BolgeSet(DecVeri(19))
             HavzaSet(DecVeri(20))
@@ -33,20 +33,20 @@ Partial Class ADSLModem
             If Len(IstasyonAdi) = 4 Then IstasyonAdi = "0" & IstasyonAdi
             If Len(HexVeri(101)) = 1 Then HexVeri(101) = "0" & HexVeri(101)
             a = HexVeri(102) & HexVeri(101)
-            ' A1, A3 and so on up to AF give pil values 0 to 7. Any other byte leaves pil at 0.
-            If HexVeri(103) = "A1" Then pil = 0
-            If HexVeri(103) = "A3" Then pil = 1
-            If HexVeri(103) = "A5" Then pil = 2
-            If HexVeri(103) = "A7" Then pil = 3
-            If HexVeri(103) = "A9" Then pil = 4
-            If HexVeri(103) = "AB" Then pil = 5
-            If HexVeri(103) = "AD" Then pil = 6
-            If HexVeri(103) = "AF" Then pil = 7
-            ' Each pil step adds 32768 on top of the 16-bit count. For example, "A3" with bytes
+            ' A1, A3 and so on up to AF give Sayfa values 0 to 7. Any other byte leaves Sayfa at 0.
+            If HexVeri(103) = "A1" Then Sayfa = 0
+            If HexVeri(103) = "A3" Then Sayfa = 1
+            If HexVeri(103) = "A5" Then Sayfa = 2
+            If HexVeri(103) = "A7" Then Sayfa = 3
+            If HexVeri(103) = "A9" Then Sayfa = 4
+            If HexVeri(103) = "AB" Then Sayfa = 5
+            If HexVeri(103) = "AD" Then Sayfa = 6
+            If HexVeri(103) = "AF" Then Sayfa = 7
+            ' Each Sayfa step adds 32768 on top of the 16-bit count. For example, "A3" with bytes
             ' "1F" and "04" gives 32768 + 7940 = 40708.
-            pil = Val(pil) * 32768
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(a, 16)
-            HafizaDur = Val(HafizaDur) + Val(pil)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HafizaDSet(HafizaDur)
 
             ' This appends to whatever HafizaD already shows, so it must come after the previous

@@ -40,25 +40,25 @@ Partial Public Class AnaSayfa1
             If Len(IstasyonAdi) = 2 Then IstasyonAdi = "000" & IstasyonAdi
             If Len(IstasyonAdi) = 3 Then IstasyonAdi = "00" & IstasyonAdi
             If Len(IstasyonAdi) = 4 Then IstasyonAdi = "0" & IstasyonAdi
-            Dim OOn As Integer
+            Dim Sayfa As Integer
 
             If Len(HexVeri(98)) = 1 Then HexVeri(98) = "0" & HexVeri(98)
             Dim sefer As String = HexVeri(99) & HexVeri(98)
             ' HexVeri(100) picks one of eight 32768-byte pages (A1=0 … AF=7). Any other value
             ' keeps page 0. For example, "A3" with offset "0100" gives 32768 + 256 = 33024 bytes.
-            If HexVeri(100) = "A1" Then OOn = 0
-            If HexVeri(100) = "A3" Then OOn = 1
-            If HexVeri(100) = "A5" Then OOn = 2
-            If HexVeri(100) = "A7" Then OOn = 3
-            If HexVeri(100) = "A9" Then OOn = 4
-            If HexVeri(100) = "AB" Then OOn = 5
-            If HexVeri(100) = "AD" Then OOn = 6
-            If HexVeri(100) = "AF" Then OOn = 7
-            OOn = Val(OOn) * 32768
+            If HexVeri(100) = "A1" Then Sayfa = 0
+            If HexVeri(100) = "A3" Then Sayfa = 1
+            If HexVeri(100) = "A5" Then Sayfa = 2
+            If HexVeri(100) = "A7" Then Sayfa = 3
+            If HexVeri(100) = "A9" Then Sayfa = 4
+            If HexVeri(100) = "AB" Then Sayfa = 5
+            If HexVeri(100) = "AD" Then Sayfa = 6
+            If HexVeri(100) = "AF" Then Sayfa = 7
+            Sayfa = Val(Sayfa) * 32768
             ' HafizaDur is the 16-bit offset within the page plus the page base already held in
-            ' OOn.
+            ' Sayfa.
             HafizaDur = Convert.ToInt32(sefer, 16)
-            HafizaDur = Val(HafizaDur) + Val(OOn)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             ' ProgressBar.Value throws if HafizaDur falls outside the bar's Minimum..Maximum, so a

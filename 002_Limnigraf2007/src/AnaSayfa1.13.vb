@@ -20,7 +20,7 @@ Partial Public Class AnaSayfa1
         Timeout.Enabled = False
         Dim hexzaman As String
 
-        Dim romatica As Integer = 0
+        Dim Sayfa As Integer = 0
 
         ' A missing index, a Nothing array or text that is not hexadecimal throws and ends in the
         ' Catch. Fields after the failing one keep their old values.
@@ -60,22 +60,22 @@ Partial Public Class AnaSayfa1
 
             hexzaman = HexVeri(102) & HexVeri(101)
 
-            If HexVeri(103) = "A1" Then romatica = 0
-                If HexVeri(103) = "A3" Then romatica = 1
-                If HexVeri(103) = "A5" Then romatica = 2
-                If HexVeri(103) = "A7" Then romatica = 3
-                If HexVeri(103) = "A9" Then romatica = 4
-                If HexVeri(103) = "AB" Then romatica = 5
-                If HexVeri(103) = "AD" Then romatica = 6
-                If HexVeri(103) = "AF" Then romatica = 7
+            If HexVeri(103) = "A1" Then Sayfa = 0
+                If HexVeri(103) = "A3" Then Sayfa = 1
+                If HexVeri(103) = "A5" Then Sayfa = 2
+                If HexVeri(103) = "A7" Then Sayfa = 3
+                If HexVeri(103) = "A9" Then Sayfa = 4
+                If HexVeri(103) = "AB" Then Sayfa = 5
+                If HexVeri(103) = "AD" Then Sayfa = 6
+                If HexVeri(103) = "AF" Then Sayfa = 7
 
             ' HexVeri(103) selects a page of 32768 bytes. A1 gives page 0, each step of 2 up to AF
             ' adds one page, and any other value counts as page 0. For example, "A3" with word
             ' 0100 gives 32768 + 256 = 33024 bytes.
-            romatica = Val(romatica) * 32768
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(hexzaman, 16)
 
-            HafizaDur = Val(HafizaDur) + Val(romatica)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
 
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"

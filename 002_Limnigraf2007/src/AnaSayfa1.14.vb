@@ -40,36 +40,36 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(100)) = 1 Then HexVeri(100) = "0" & HexVeri(100)
             yyy = HexVeri(101) & HexVeri(100)
 
-            Dim bas As Integer
+            Dim Sayfa As Integer
             ' Byte 102 selects a 32768-byte page: A1 to AF give pages 0 to 7. An unmatched code
-            ' leaves bas at 0, so only the low 16 bits count.
+            ' leaves Sayfa at 0, so only the low 16 bits count.
             Select Case HexVeri(102)
                 Case "A1"
-                    bas = 0
+                    Sayfa = 0
                 Case "A3"
-                    bas = 1
+                    Sayfa = 1
                 Case "A5"
-                    bas = 2
+                    Sayfa = 2
                 Case "A5"
-                    bas = 2
+                    Sayfa = 2
                 Case "A7"
-                    bas = 3
+                    Sayfa = 3
                 Case "A9"
-                    bas = 4
+                    Sayfa = 4
                 Case "AB"
-                    bas = 5
+                    Sayfa = 5
                 Case "AD"
-                    bas = 6
+                    Sayfa = 6
                 Case "AF"
-                    bas = 7
+                    Sayfa = 7
             End Select
-            bas = Val(bas) * 32768
+            Sayfa = Val(Sayfa) * 32768
 
             'Memory Durumu Bilgileri
             HafizaDur = Convert.ToInt32(yyy, 16)
             ' For example, page "A3" with bytes 101 = "12" and 100 = "34" gives 4660 + 32768 =
             ' 37428 bytes.
-            HafizaDur = Val(HafizaDur) + Val(bas)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             ' ProgressBar.Value outside Minimum..Maximum throws ArgumentOutOfRangeException, which

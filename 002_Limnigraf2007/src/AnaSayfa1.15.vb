@@ -32,31 +32,31 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(103)) = 1 Then HexVeri(103) = "0" & HexVeri(103)
             yyy = HexVeri(104) & HexVeri(103)
 
-            Dim bas As Integer
+            Dim Sayfa As Integer
             ' Byte 105 selects a 32768-byte page: A1 to AF give pages 0 to 7.
             Select Case HexVeri(105)
                 Case "A1"
-                    bas = 0
+                    Sayfa = 0
                 Case "A3"
-                    bas = 1
+                    Sayfa = 1
                 Case "A5"
-                    bas = 2
+                    Sayfa = 2
                 Case "A7"
-                    bas = 3
+                    Sayfa = 3
                 Case "A9"
-                    bas = 4
+                    Sayfa = 4
                 Case "AB"
-                    bas = 5
+                    Sayfa = 5
                 Case "AD"
-                    bas = 6
+                    Sayfa = 6
                 Case "AF"
-                    bas = 7
+                    Sayfa = 7
             End Select
-            bas = Val(bas) * 32768
+            Sayfa = Val(Sayfa) * 32768
 
             'Memory Durumu Bilgileri
             HafizaDur = Convert.ToInt32(yyy, 16)
-            HafizaDur = Val(HafizaDur) + Val(bas)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             HafizaDurum.Value = HafizaDur
@@ -312,7 +312,7 @@ Partial Public Class AnaSayfa1
 
             Dim DegerTrim As String
             Dim DegerTrimD As String
-            Dim IstSayi As Integer
+            Dim Sayfa As Integer
 
             If Len(HexVeri(20)) = 1 Then HexVeri(20) = "0" & HexVeri(20)
             DegerTrim = HexVeri(21) & HexVeri(20)
@@ -327,17 +327,17 @@ Partial Public Class AnaSayfa1
             If Len(HexVeri(155)) = 1 Then HexVeri(155) = "0" & HexVeri(155)
             DegerTrimD = HexVeri(156) & HexVeri(155)
             ' Byte 157 picks a 32768-byte bank: A1 is 0, A3 is 1, and so on up to AF as 7.
-            If HexVeri(157) = "A1" Then IstSayi = 0
-            If HexVeri(157) = "A3" Then IstSayi = 1
-            If HexVeri(157) = "A5" Then IstSayi = 2
-            If HexVeri(157) = "A7" Then IstSayi = 3
-            If HexVeri(157) = "A9" Then IstSayi = 4
-            If HexVeri(157) = "AB" Then IstSayi = 5
-            If HexVeri(157) = "AD" Then IstSayi = 6
-            If HexVeri(157) = "AF" Then IstSayi = 7
-            IstSayi = Val(IstSayi) * 32768
+            If HexVeri(157) = "A1" Then Sayfa = 0
+            If HexVeri(157) = "A3" Then Sayfa = 1
+            If HexVeri(157) = "A5" Then Sayfa = 2
+            If HexVeri(157) = "A7" Then Sayfa = 3
+            If HexVeri(157) = "A9" Then Sayfa = 4
+            If HexVeri(157) = "AB" Then Sayfa = 5
+            If HexVeri(157) = "AD" Then Sayfa = 6
+            If HexVeri(157) = "AF" Then Sayfa = 7
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(DegerTrimD, 16)
-            HafizaDur = Val(HafizaDur) + Val(IstSayi)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             HafizaDurum.Value = HafizaDur

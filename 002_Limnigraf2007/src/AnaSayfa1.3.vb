@@ -17,7 +17,7 @@ Partial Public Class AnaSayfa1
 
             Dim DegerTrim As String
             Dim DegerTrimD As String
-            Dim IstSayi As Integer
+            Dim Sayfa As Integer
             Dim HSure As String
             Dim HizTarih As String
 
@@ -40,34 +40,34 @@ Partial Public Class AnaSayfa1
             ' Byte 155 picks a 32768-byte bank: A1 is 0, A3 is 1, and so on up to AF as 7. Any
             ' other value leaves the bank at 0.
             If HexVeri(155) = "A1" Then
-                IstSayi = 0
+                Sayfa = 0
             End If
             If HexVeri(155) = "A3" Then
-                IstSayi = 1
+                Sayfa = 1
             End If
             If HexVeri(155) = "A5" Then
-                IstSayi = 2
+                Sayfa = 2
             End If
             If HexVeri(155) = "A7" Then
-                IstSayi = 3
+                Sayfa = 3
             End If
             If HexVeri(155) = "A9" Then
-                IstSayi = 4
+                Sayfa = 4
             End If
             If HexVeri(155) = "AB" Then
-                IstSayi = 5
+                Sayfa = 5
             End If
             If HexVeri(155) = "AD" Then
-                IstSayi = 6
+                Sayfa = 6
             End If
             If HexVeri(155) = "AF" Then
-                IstSayi = 7
+                Sayfa = 7
             End If
-            IstSayi = Val(IstSayi) * 32768
+            Sayfa = Val(Sayfa) * 32768
             HafizaDur = Convert.ToInt32(DegerTrimD, 16)
             ' The bank offset is added to the 16-bit count. Example: 155 = "A3", 154 = "12", 153 =
             ' "34" gives 0x1234 + 32768 = 4660 + 32768 = 37428 bytes.
-            HafizaDur = Val(HafizaDur) + Val(IstSayi)
+            HafizaDur = Val(HafizaDur) + Val(Sayfa)
             HDeger.Text = HafizaDur
             HDeger.Text = HDeger.Text & " Byte"
             HafizaDurum.Value = HafizaDur
