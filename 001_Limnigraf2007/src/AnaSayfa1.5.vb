@@ -424,7 +424,7 @@ komut:
         Verigec = "&B00000000"
         ' Opens the report with the program registered for .txt files.
         If setupokut = True Then
-            Dim site As Process = Process.Start(OkunanDosyaAd)
+            Process.Start(OkunanDosyaAd)
             Mesaj.Visible = True
         End If
         HamDosyaAdi.Visible = True

@@ -18,7 +18,7 @@ Partial Public Class Iletisim
     Private Sub GSM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GSM.Click
         Try
             ' A missing or failing program is ignored, so the modem window still opens.
-            Dim p As Process = Process.Start("Lim IstasyonE.exe")
+            Process.Start("Lim IstasyonE.exe")
         Catch ex As Exception
         End Try
         ADSLModem.ShowDialog()
@@ -39,7 +39,7 @@ Partial Public Class Iletisim
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             ' Relative name; a failure to start is reported to the user.
-            Dim p As Process = Process.Start("Rendadex Limnigraph 5.0503.exe")
+            Process.Start("Rendadex Limnigraph 5.0503.exe")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -49,7 +49,7 @@ Partial Public Class Iletisim
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         'open manual from programinstallation folder , Rendadex5E.pdf
         Try
-            Dim p As Process = Process.Start("Rendadex5E.pdf")
+            Process.Start("Rendadex5E.pdf")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

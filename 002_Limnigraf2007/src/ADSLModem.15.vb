@@ -506,7 +506,6 @@ Partial Public Class ADSLModem
         Bag = False
         Time.Enabled = True
         CihazResetle = False
-        Dim Brestron As Boolean = False
         Blok.Visible = False
         SetupKuruldu = False
         HataMesaj.Clear()
@@ -570,7 +569,6 @@ Partial Public Class ADSLModem
     Private Sub BaglantiSon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BaglantiSon.Click
         ButonVeri = False
         Bag = False
-        Dim Brestron As Boolean = False
         LimnigrafBilgi = False
         Try
             ' The buttons are disabled before the socket is touched, so they stay disabled even if

@@ -448,7 +448,7 @@ Bitis:
 
         ' Opens the report with the program associated with .txt files.
         If setupokut = True Then
-            Dim myprocess As Process = System.Diagnostics.Process.Start(raporDosyaAdi)
+            System.Diagnostics.Process.Start(raporDosyaAdi)
             Mesaj.Visible = True
         End If
         HamDosyaAdi.Visible = True

@@ -18,9 +18,8 @@ Public Class Iletisim
     End Sub
     Private Sub GSM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GSM.Click
         Try
-            Dim SocketDosyasi As Process
             ' A failed start is ignored, and the modem form still opens.
-            SocketDosyasi = Process.Start("Lim Istasyon.exe")
+            Process.Start("Lim Istasyon.exe")
         Catch ex As Exception
         End Try
 
@@ -28,8 +27,7 @@ Public Class Iletisim
         Application.Exit()
     End Sub
     Private Sub GPRS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ImaBA74 As Process
-        ImaBA74 = Process.Start("C:\Hidro 11-08\Hidro . 11-08")
+        Process.Start("C:\Hidro 11-08\Hidro . 11-08")
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         FlashKart.ShowDialog()
@@ -39,8 +37,7 @@ Public Class Iletisim
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Launch errors are reported to the user with a message.
         Try
-            Dim SocketDosyasi As Process
-            SocketDosyasi = Process.Start("Rendadex Limnigraph 5.0503.exe")
+            Process.Start("Rendadex Limnigraph 5.0503.exe")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -48,8 +45,7 @@ Public Class Iletisim
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
-            Dim SocketDosyasi As Process
-            SocketDosyasi = Process.Start("Rendadex5.pdf")
+            Process.Start("Rendadex5.pdf")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
