@@ -15,7 +15,7 @@ Partial Public Class ADSLModem
         Dim IpStat1 As String
         Dim IpStat2 As String
         Dim IPNo As String = "Yok"
-        Dim STica As String = "Yok"
+        Dim IstNo As String = "Yok"
         Dim DeAlarm As String = "Yok"
         Dim YakAlarm As String = "Yok"
 
@@ -29,46 +29,43 @@ Partial Public Class ADSLModem
 
                 ilk = oku.ReadLine
                 ' Each alarm type is followed by four lines. The second goes to IPNo, the third to
-                ' STica and the fourth to YakAlarm. The first is read but not used.
+                ' IstNo and the fourth to YakAlarm. The first is read but not used.
                 Select Case ilk
                     Case "Dusuk Alarmi"
-                        Dim STi As String
                         Dim AR As String
                         Dim DA As String
                         Dim YA As String
-                        STi = oku.ReadLine
+                        oku.ReadLine()
                         AR = oku.ReadLine
                         DA = oku.ReadLine
                         Yalarm = True
                         Halarm = True
                         YA = oku.ReadLine
                         IPNo = AR
-                        STica = DA
+                        IstNo = DA
                         DeAlarm = "Dusuk"
                         YakAlarm = YA
                         AlarmFlash = True
                     Case "Yuksek Alarmi"
-                        Dim STi As String
                         Dim AR As String
                         Dim DA As String
                         Dim YA As String
-                        STi = oku.ReadLine
+                        oku.ReadLine()
                         AR = oku.ReadLine
                         DA = oku.ReadLine
                         YA = oku.ReadLine
                         Yalarm = True
                         Halarm = True
                         IPNo = AR
-                        STica = DA
+                        IstNo = DA
                         YakAlarm = YA
                         DeAlarm = "Yuksek"
                         AlarmFlash = True
                     Case "Hizli Yukselim Alarmi"
-                        Dim STi As String
                         Dim AR As String
                         Dim DA As String
                         Dim YA As String
-                        STi = oku.ReadLine
+                        oku.ReadLine()
                         AR = oku.ReadLine
                         DA = oku.ReadLine
                         YA = oku.ReadLine
@@ -76,7 +73,7 @@ Partial Public Class ADSLModem
                         Halarm = True
                         DeAlarm = "Hizli Yuk."
                         IPNo = AR
-                        STica = DA
+                        IstNo = DA
                         YakAlarm = YA
                         AlarmFlash = True
                     Case "Limnigraf Batarya Alarm"
@@ -92,7 +89,7 @@ Partial Public Class ADSLModem
                         Halarm = True
                         DeAlarm = "Batarya"
                         IPNo = AR
-                        STica = DA
+                        IstNo = DA
                         YakAlarm = YA
                         AlarmFlash = True
 
@@ -159,7 +156,7 @@ Partial Public Class ADSLModem
                             ' A row matches only when both C5 (the IP line) and C6 (the station
                             ' line) equal the alarm file values.
                             If Liste.Rows(i2).Cells("C5").Value = IPNo Then
-                                If Liste.Rows(i2).Cells("C6").Value = STica Then
+                                If Liste.Rows(i2).Cells("C6").Value = IstNo Then
                                     Liste.Rows(i2).Cells("C9").Value = YakAlarm
                                     Liste.Rows(i2).Cells("C23").Value = DeAlarm
                                 End If
