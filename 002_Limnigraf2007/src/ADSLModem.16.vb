@@ -320,7 +320,6 @@ Partial Public Class ADSLModem
         AktarDurdur.Visible = False
         VeriOku.Enabled = True
 
-        Dim a As String
         Dim Hata As Boolean = False
 
 
@@ -395,8 +394,6 @@ Partial Public Class ADSLModem
         End If
         ' 1440 must split evenly into OrtUrt × Aralik. For 4 × 15 = 60 the quotient is 24 and
         ' passes. For 7 × 1 = 7 or 8 × 8 = 64 (22.5) a remainder is left and it is flagged.
-        a = Val(OrtUrt.Text) * Val(Aralik.Text)
-        a = Val(1440) / Val(a)
         If Val(1440) Mod (Val(OrtUrt.Text) * Val(Aralik.Text)) <> 0 Then
             HataMesaj.SetError(Aralik, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             HataMesaj.SetError(OrtUrt, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")

@@ -83,7 +83,6 @@ Partial Public Class AnaSayfa1
         VeriOku.Enabled = True
         StVeri = Nothing
         Dim admin As Boolean = False
-        Dim Gonder As String
         I = 0
         SeriTimesay = 0
         If Val(Bolge.Text) > 255 Or Val(Bolge.Text) < 1 Then
@@ -153,8 +152,6 @@ Partial Public Class AnaSayfa1
         End If
         ' A whole quotient such as 1440 / (5 × 6) = "48" passes. A product that does not divide
         ' 1440 exactly, such as 7 or 960, is rejected.
-        Gonder = Val(OrtUrt.Text) * Val(Aralik.Text)
-        Gonder = Val(1440) / Val(Gonder)
         If 1440 Mod (Val(OrtUrt.Text) * Val(Aralik.Text)) <> 0 Then
             HataMesaj.SetError(Aralik, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
             HataMesaj.SetError(OrtUrt, "Aralık ve Ortalama üreticinin çarpımı 1440 Tam Bölünmeli")
