@@ -11,8 +11,10 @@ Public Class YazdirTestleri
 
     <Fact>
     Public Sub Onizleme_UzunListeIkiSayfa()
-        ' As "Line veya GSM Modem" opens it, with no port kept.
+        ' As "Line veya GSM Modem" opens it, with no port and no list kept (closing it saves the
+        ' list).
         Registry.CurrentUser.DeleteValue("PortNo", False)
+        IO.File.Delete("C:\Rendadex Data\Lim Liste.txt")
         MyProject.Forms.Iletisim.SecimYap = "Modem"
         Using mesaj As New Mesajlar()
             Dim f As New AnaSayfa1()
