@@ -142,19 +142,19 @@ a654er:
 
             AnlikSev.Text = "With Reset"
 
-            ' A five-character value starting with 65 is read as a negative 16-bit number: 65535
-            ' gives 65536 - 65535 = 1, shown as -1. When eksicek is False the label keeps "With
-            ' Reset".
+            ' With eksicek set the label shows Esel's value. A five-character value starting with 65
+            ' is read as a negative 16-bit number: 65535 gives 65536 - 65535 = 1, shown as -1. When
+            ' eksicek is False the label keeps "With Reset".
             If eksicek = True Then
-                If Len(Anlik) = 5 Then
-                    If Mid(Anlik, 1, 2) = 65 Then
-                        AnlikSev.Text = Val(65536) - Val(Anlik)
+                If Len(Esel.Text) = 5 Then
+                    If Mid(Esel.Text, 1, 2) = 65 Then
+                        AnlikSev.Text = Val(65536) - Val(Esel.Text)
                         AnlikSev.Text = "-" & AnlikSev.Text
                     Else
-                        AnlikSev.Text = Anlik
+                        AnlikSev.Text = Esel.Text
                     End If
                 Else
-                    AnlikSev.Text = Anlik
+                    AnlikSev.Text = Esel.Text
                 End If
             End If
 

@@ -97,16 +97,16 @@ Partial Public Class AnaSayfa1
             LimTar.Text = "  "
             ResButon.Enabled = False
 
-            ' Unless eksicek is set, the label keeps "With Reset".
+            ' Unless eksicek is set, the label keeps "With Reset"; with it, it shows Esel's value.
             AnlikSev.Text = "With Reset"
             If eksicek = True Then
-                If Len(SonZamanIDegeri) = 5 Then
-                    If Mid(SonZamanIDegeri, 1, 2) = 65 Then
-                        AnlikSev.Text = 65536 - Val(SonZamanIDegeri)
+                If Len(Esel.Text) = 5 Then
+                    If Mid(Esel.Text, 1, 2) = 65 Then
+                        AnlikSev.Text = 65536 - Val(Esel.Text)
                         AnlikSev.Text = "-" & AnlikSev.Text
-                    Else : AnlikSev.Text = SonZamanIDegeri
+                    Else : AnlikSev.Text = Esel.Text
                     End If
-                Else : AnlikSev.Text = SonZamanIDegeri
+                Else : AnlikSev.Text = Esel.Text
                 End If
             End If
             '++++++++++++++++++++++++++++++++++++

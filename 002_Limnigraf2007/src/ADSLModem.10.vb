@@ -113,7 +113,8 @@ Partial Public Class ADSLModem
 
             If Len(HexVeri(22)) = 1 Then HexVeri(22) = "0" & HexVeri(22)
             Dim Esel As String = HexVeri(23) & HexVeri(22)
-            EselSet(Convert.ToInt32(Esel, 16))
+            Esel = Convert.ToInt32(Esel, 16)
+            EselSet(Esel)
             OrtUrtSet(DecVeri(24))
             AralikSet(DecVeri(25))
             BolenSet(DecVeri(33))

@@ -428,6 +428,13 @@ Partial Public Class ADSLModem
         If IkiMin = "" Then
             IkiMin = 0
         End If
+        ' A wait above 255 minutes (480 minus the minute for a period of 480) does not fit its
+        ' byte: the load stops as a failed send does.
+        If Val(IkiMin) > 255 Then
+            ZamanAsimi.Enabled = False
+            MsgBox("#HATA08#  Limnigrafa Bilgi Yüklenemedi", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         IkiMinAdr = New Byte() {"&h" + Hex(IkiMin)}
 
         OrtUrtAdress = New Byte() {"&h" + Hex(OrtUrt.Text)}

@@ -137,7 +137,8 @@ Partial Public Class ADSLModem
             End If
             ' The gauge value is bytes 21 (high) and 20 (low).
             birlesikhafizagerekli = HexVeri(21) & HexVeri(20)
-            EselSet(Convert.ToInt32(birlesikhafizagerekli, 16))
+            Dim EselDeger As String = Convert.ToInt32(birlesikhafizagerekli, 16)
+            EselSet(EselDeger)
             OrtUrtSet(DecVeri(22))
             AralikSet(DecVeri(23))
             BolenSet(DecVeri(31))
@@ -162,14 +163,14 @@ Partial Public Class ADSLModem
             ResButon1Set(False)
             AnlikSevSet("Reset Edilmiş")
             If eksicek Then
-                If Len(birlesikhafizagerekli) = 5 Then
-                    If Mid(birlesikhafizagerekli, 1, 2) = 65 Then
-                        AnlikSevSet(Val(65536) - Val(birlesikhafizagerekli)) : AnlikSevSet("-" & AnlikSev.Text)
+                If Len(EselDeger) = 5 Then
+                    If Mid(EselDeger, 1, 2) = 65 Then
+                        AnlikSevSet(Val(65536) - Val(EselDeger)) : AnlikSevSet("-" & AnlikSev.Text)
                     Else
-                        AnlikSevSet(birlesikhafizagerekli)
+                        AnlikSevSet(EselDeger)
                     End If
                 Else
-                    AnlikSevSet(birlesikhafizagerekli)
+                    AnlikSevSet(EselDeger)
                 End If
             End If
 

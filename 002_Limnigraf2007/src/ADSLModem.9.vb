@@ -77,7 +77,8 @@ Partial Class ADSLModem
             'GD16xx DIP
             If Len(HexVeri(23)) = 1 Then HexVeri(23) = "0" & HexVeri(23)
             a = HexVeri(24) & HexVeri(23)
-            EselSet(Convert.ToInt32(a, 16))
+            a = Convert.ToInt32(a, 16)
+            EselSet(a)
             OrtUrtSet(DecVeri(25))
             AralikSet(DecVeri(26))
             BolenSet(DecVeri(34))
@@ -93,18 +94,19 @@ Partial Class ADSLModem
             LimTarSet("  ")
             ResButon1Set(False)
 
-            ' "Reset Edilmiş" is the default text and stays unless eksicek replaces it below.
+            ' "Reset Edilmiş" is the default text and stays unless eksicek replaces it with Esel's
+            ' value below.
             AnlikSevSet("Reset Edilmiş")
             If eksicek = True Then
-                If Len(tarih) = 5 Then
-                    If Mid(tarih, 1, 2) = 65 Then
-                        AnlikSevSet(Val(65536) - Val(tarih))
+                If Len(a) = 5 Then
+                    If Mid(a, 1, 2) = 65 Then
+                        AnlikSevSet(Val(65536) - Val(a))
                         AnlikSevSet("-" & AnlikSev.Text)
                     Else
-                        AnlikSevSet(tarih)
+                        AnlikSevSet(a)
                     End If
                 Else
-                    AnlikSevSet(tarih)
+                    AnlikSevSet(a)
                 End If
             End If
 

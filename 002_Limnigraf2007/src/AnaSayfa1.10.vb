@@ -63,7 +63,16 @@ Partial Public Class AnaSayfa1
         If AddSay = 1000 Then IkiMin = 0
 
         If IkiMin = "" Then IkiMin = 0
-        ' The wait must fit in 0 to 255 to become a byte.
+        ' The wait must fit in 0 to 255 to become a byte. A longer one (480 minus the minute for a
+        ' period of 480) cannot be sent, and the load stops as a failed write does.
+        If Val(IkiMin) > 255 Then
+            SetupKur = False
+            Timeout.Enabled = False
+            DataTime.Enabled = False
+            ReadTime.Enabled = False
+            MsgBox("#HATA08#  Limnigrafa Bilgi Yüklenemedi", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim IkiMinAdr As Object = New Byte() {CByte("&h" & Hex(IkiMin))}
 
         Dim OrtUrtAdress As Object = New Byte() {CByte("&h" & Hex(OrtUrt.Text))}

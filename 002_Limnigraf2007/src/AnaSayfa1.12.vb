@@ -100,18 +100,19 @@ Partial Public Class AnaSayfa1
             KurTar.Text = zm1
             LimTar.Text = "  "
             ResButon.Enabled = False
-            ' "Reset Edilmiş" stays as the instant-value text unless eksicek is set.
+            ' "Reset Edilmiş" stays as the instant-value text unless eksicek is set; then Esel's
+            ' value is shown.
             AnlikSev.Text = "Reset Edilmiş"
             If eksicek = True Then
-                If Len(zm1) = 5 Then
-                    If Mid(zm1, 1, 2) = 65 Then
-                        AnlikSev.Text = Val(65536) - Val(zm1)
+                If Len(Esel.Text) = 5 Then
+                    If Mid(Esel.Text, 1, 2) = 65 Then
+                        AnlikSev.Text = Val(65536) - Val(Esel.Text)
                         AnlikSev.Text = "-" & AnlikSev.Text
                     Else
-                        AnlikSev.Text = zm1
+                        AnlikSev.Text = Esel.Text
                     End If
                 Else
-                    AnlikSev.Text = zm1
+                    AnlikSev.Text = Esel.Text
                 End If
             End If
 

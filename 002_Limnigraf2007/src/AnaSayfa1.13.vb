@@ -140,21 +140,21 @@ Partial Public Class AnaSayfa1
             LimTar.Text = "  "
 
             ' After a reset the reset button is turned off, and the live reading shows the reset
-            ' text instead of a value.
+            ' text instead of a value, or Esel's value when eksicek is set.
             ResButon.Enabled = False
 
             AnlikSev.Text = "Reset Edilmiş"
 
             If eksicek = True Then
-                If Len(hexzaman) = 5 Then
-                    If Mid(hexzaman, 1, 2) = 65 Then
-                        AnlikSev.Text = Val(65536) - Val(hexzaman)
+                If Len(Esel.Text) = 5 Then
+                    If Mid(Esel.Text, 1, 2) = 65 Then
+                        AnlikSev.Text = Val(65536) - Val(Esel.Text)
                         AnlikSev.Text = "-" & AnlikSev.Text
                     Else
-                        AnlikSev.Text = hexzaman
+                        AnlikSev.Text = Esel.Text
                     End If
                 Else
-                    AnlikSev.Text = hexzaman
+                    AnlikSev.Text = Esel.Text
                 End If
             End If
 

@@ -152,6 +152,13 @@ Public Class ADSLModemTestleri
             f.LimnigrafOku.PerformClick()
             Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Skip(n).Contains("Limnigrafdan Kurulum Değeri Alındı")), hat.Kayit())
             Assert.Equal({True, True, False}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
+            ' A period of 4 x 120 minutes: its wait to the next slot does not fit a byte, so the load fails.
+            f.BilgiOku.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() f.Yukle.Visible), hat.Kayit())
+            GetType(Control).GetMethod("OnKeyPress", Her).Invoke(f.Sifre, {New KeyPressEventArgs("1"c)})
+            f.Sifre.Text = "1923" : f.OrtUrt.Text = "4" : f.Aralik.Text = "120"
+            f.Yukle.PerformClick()
+            Assert.True(Kaydedici.Beklet(Function() mesaj.Metinler.Contains("#HATA08#  Limnigrafa Bilgi Yüklenemedi")), hat.Kayit())
             f.BaglantiSon.PerformClick()
             Assert.Equal("Bağlantı Kesildi", r.Cells("C16").Value)
             Kapat(f)
@@ -233,19 +240,23 @@ Public Class ADSLModemTestleri
     End Sub
 
     ' Each reader at its own offset from SetupOku's layout: alarm code F4 turns all three alarms on,
-    ' Ring5 (yy mm dd, day of week, hh mi) and the download headers' wait are read from their bytes.
+    ' Ring5 (yy mm dd, day of week, hh mi) and the download headers' wait are read from their bytes,
+    ' and with the negative-level option on the instant level is Esel, signed (0xFFF6 is -10).
     <Theory>
     <InlineData("ResetSetupOku", 0)>
     <InlineData("RResetSetupOku", 3)>
     <InlineData("ResetVeriSetup", 2)>
     <InlineData("RResetVeriSetup", 5)>
-    Public Sub SifirlamaCerceveleri_AlarmRing5VeBeklemeyiOkur(ByVal ad As String, ByVal kayma As Integer)
+    Public Sub SifirlamaCerceveleri_AlarmRing5BeklemeVeEksiEseliOkur(ByVal ad As String, ByVal kayma As Integer)
         Dim c(172) As Byte
         c(7 + kayma) = 45
+        c(20 + kayma) = &HF6 : c(21 + kayma) = &HFF
         c(25 + kayma) = &HF4
         Array.Copy(New Byte() {&H24, &H3, &H15, &H5, &H10, &H20}, 0, c, 56 + kayma, 6)
         Using f As New ADSLModem()
+            GetType(ADSLModem).GetField("eksicek", Her).SetValue(f, True)
             CerceveTestleri.Coz(f, c, Sub() CallByName(f, ad, CallType.Method))
+            Assert.Equal("-10", f.AnlikSev.Text)
             Assert.Equal({True, True, True}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
             Assert.Equal("15/03/24  10:20", f.Ring5.Text)
             If ad.EndsWith("VeriSetup") Then Assert.Equal("45", CStr(GetType(ADSLModem).GetField("BeklemeSuresi", Her).GetValue(f)))

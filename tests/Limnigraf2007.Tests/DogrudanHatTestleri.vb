@@ -172,6 +172,14 @@ Public Class DogrudanHatTestleri
             f = o.Ac()
             Assert.Equal({"7", "1234", "2", "30", "200", "300", "40"}, {f.Bolge.Text, f.Istasyom.Text, f.OrtUrt.Text, f.Aralik.Text, f.Esel.Text, f.UstAlarm.Text, f.HizAlarm.Text})
             Assert.Equal({True, False, True}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
+            ' A period of 4 x 120 minutes divides the day, but its wait to the next slot does not fit
+            ' a byte: the load fails, and the next read (past the stand-in's 5 s frame wait) is a read.
+            o.BilgiOku()
+            f.OrtUrt.Text = "4" : f.Aralik.Text = "120"
+            Yaz(f.Sifre, "1923")
+            o.Tikla(f.Yukle, "#HATA08#  Limnigrafa Bilgi Yüklenemedi")
+            Kaydedici.Beklet(Function() False, 6)
+            o.Tikla(f.LimnigrafOku, KurulumAlindi)
         End Using
     End Sub
 
@@ -282,10 +290,12 @@ Public Class DogrudanHatTestleri
     End Sub
 
     <Fact>
-    Public Sub ResetCerceveleri_Ring5GununuOkur()
+    Public Sub ResetCerceveleri_Ring5VeEksiEseliOkur()
         ' Ring5 (yy mm dd, weekday, hh mi) at ResetSetupOku's 56; RResetSetupOku reads every
-        ' index + 3, ResetVeriSetup + 2.
+        ' index + 3, ResetVeriSetup + 2. With the negative-level option on, the instant level of a
+        ' reset recorder is its Esel, signed: 0xFFF6 is -10.
         Using mesaj As New Mesajlar(), f As New AnaSayfa1()
+            GetType(AnaSayfa1).GetField("eksicek", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, True)
             For Each d As KeyValuePair(Of Integer, Action) In New Dictionary(Of Integer, Action) From {{0, AddressOf f.ResetSetupOku}, {3, AddressOf f.RResetSetupOku}, {2, AddressOf f.ResetVeriSetup}}
                 For k As Integer = 0 To 200
                     f.DecVeri(k) = "0" : f.HexVeri(k) = "0"
@@ -294,8 +304,10 @@ Public Class DogrudanHatTestleri
                 For k As Integer = 0 To 5
                     f.DecVeri(56 + d.Key + k) = CStr(ring(k)) : f.HexVeri(56 + d.Key + k) = Hex(ring(k))
                 Next
+                f.HexVeri(20 + d.Key) = "F6" : f.HexVeri(21 + d.Key) = "FF"
                 d.Value.Invoke()
                 Assert.Equal("21/05/26  14:30", f.Ring5.Text)
+                Assert.Equal("-10", f.AnlikSev.Text)
             Next
             Assert.Empty(mesaj.Metinler)
         End Using
