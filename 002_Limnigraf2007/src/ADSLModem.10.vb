@@ -288,9 +288,11 @@ Partial Public Class ADSLModem
             Dim SeriNo As String = HexVeri(166) & HexVeri(165)
             SeriNo = Convert.ToInt32(SeriNo, 16)
             ' Byte 167 is compared in decimal. 17 or 11 means the optical type and 33 means the
-            ' pressure type. Any other value leaves the serial number box untouched.
+            ' pressure type. Any other value leaves the serial number box untouched. The report
+            ' names the type from CihazType.
+            CihazType = "Optik"
             If DecVeri(167) = "17" Or DecVeri(167) = "11" Then SeriNoSet(SeriNo & "   Optik Kodlu Limnigraf")
-            If DecVeri(167) = "33" Then SeriNoSet(SeriNo & "   Basınc Sensörlü Limnigraf")
+            If DecVeri(167) = "33" Then CihazType = "Basinc" : SeriNoSet(SeriNo & "   Basınc Sensörlü Limnigraf")
 
         Catch ex As Exception
             ' Restores the controls so the user can read again, since a failed decode may have

@@ -350,11 +350,14 @@ Partial Public Class ADSLModem
             Dim Veriarasi As String = HexVeri(169) + HexVeri(168)
             Veriarasi = Convert.ToInt32(Veriarasi, 16)
             ' DecVeri(170) gives the sensor type: 17 or 11 means optical encoder, 33 means
-            ' pressure sensor. Any other value leaves the serial number field unset.
+            ' pressure sensor. Any other value leaves the serial number field unset. The report
+            ' names the type from CihazType.
+            CihazType = "Optik"
             If DecVeri(170) = "17" Or DecVeri(170) = "11" Then
                 Call SeriNoSet(Veriarasi + "   Optik Kodlu Limnigraf")
             End If
             If DecVeri(170) = "33" Then
+                CihazType = "Basinc"
                 Call SeriNoSet(Veriarasi + "   Basınc Sensörlü Limnigraf")
             End If
 

@@ -241,7 +241,8 @@ Public Class ADSLModemTestleri
 
     ' Each reader at its own offset from SetupOku's layout: alarm code F4 turns all three alarms on,
     ' Ring5 (yy mm dd, day of week, hh mi) and the download headers' wait are read from their bytes,
-    ' and with the negative-level option on the instant level is Esel, signed (0xFFF6 is -10).
+    ' with the negative-level option on the instant level is Esel, signed (0xFFF6 is -10), and
+    ' type 33 is a pressure recorder.
     <Theory>
     <InlineData("ResetSetupOku", 0)>
     <InlineData("RResetSetupOku", 3)>
@@ -251,6 +252,7 @@ Public Class ADSLModemTestleri
         Dim c(172) As Byte
         c(7 + kayma) = 45
         c(20 + kayma) = &HF6 : c(21 + kayma) = &HFF
+        c(165 + kayma) = 33
         c(25 + kayma) = &HF4
         Array.Copy(New Byte() {&H24, &H3, &H15, &H5, &H10, &H20}, 0, c, 56 + kayma, 6)
         Using f As New ADSLModem()
@@ -259,7 +261,11 @@ Public Class ADSLModemTestleri
             Assert.Equal("-10", f.AnlikSev.Text)
             Assert.Equal({True, True, True}, {f.UstAlarmcheck.Checked, f.AltAlarmCheck.Checked, f.HizliAlarmCheck.Checked})
             Assert.Equal("15/03/24  10:20", f.Ring5.Text)
-            If ad.EndsWith("VeriSetup") Then Assert.Equal("45", CStr(GetType(ADSLModem).GetField("BeklemeSuresi", Her).GetValue(f)))
+            If ad.EndsWith("VeriSetup") Then
+                Assert.Equal("45", CStr(GetType(ADSLModem).GetField("BeklemeSuresi", Her).GetValue(f)))
+                ' The download's report names a pressure recorder (type 33) as such.
+                Assert.Equal("Basinc", CStr(GetType(ADSLModem).GetField("CihazType", Her).GetValue(f)))
+            End If
         End Using
     End Sub
 
